@@ -1,0 +1,53 @@
+Partial Class frmLadder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditReadMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditInsMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCngMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditClearAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCmnt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditPrgCmnt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDisp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCnv As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSim As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSym As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSynOrA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSynOrB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSymLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymShortLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymLeftDown As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymRightUp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSymCoil As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSymIONo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSymCntClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymSet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymRes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymMCS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymMCR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmLadder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuSymEnd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymClearCell As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymClearLeftDown As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymClearScr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDispPrev As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDispNext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDispTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDispLast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDispLineNo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDispCursor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDispIONo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDispCoil As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As ToolStripSeparator
+    Friend WithEvents mnuDispCmnt As ToolStripMenuItem
+    Friend WithEvents mnuDispCmntOn As ToolStripMenuItem
+    Friend WithEvents mnuDispCmntOff As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As ToolStripSeparator
+    Friend WithEvents mnuDispIL As ToolStripMenuItem
+    Friend WithEvents mnuCnvChk As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCnvRun As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCnvResult As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimRun As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimEnd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSimMon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSimSetRes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimTK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimCK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents VsbLadScr As System.Windows.Forms.VScrollBar
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents mnuCnvCdt As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents mnuTest As ToolStripMenuItem
+    Friend WithEvents mnuTestStatus As ToolStripMenuItem
+    Friend WithEvents Timer1 As Timer
+    Friend WithEvents mnuTestVer As ToolStripMenuItem
+    Friend WithEvents mnuFileTxtOut As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents SaveFileDialog2 As SaveFileDialog
+    Friend WithEvents mnuHide As ToolStripMenuItem
+    Friend WithEvents mnuHideCellCopy As ToolStripMenuItem
+End Class
