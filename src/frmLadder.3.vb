@@ -596,8 +596,9 @@ L1:
         If frmPrgCmnt.Visible Then
             frmPrgCmnt.Close()
         End If
-        ' A program named "未定義" is first asked for a name; cancelling returns without saving.
-        If gNowLadFileName = "未定義" Then
+        ' A new program, named "未定義.lad" by SubFileNew, is first asked for a name; cancelling
+        ' returns without saving.
+        If gNowLadFileName = "未定義.lad" Then
 
             Dim buf As String
 

@@ -533,6 +533,39 @@ L999:
             Call DspEdtBuf()
         End If
     End Sub
+    Private Sub MnuSymRightUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSymRightUp.Click
+        ' Column 6 and row 0 are excluded; the branch goes up from the right edge of this cell, so
+        ' it sets Down on the cell above right and Up on the cell to the right.
+        If (mEditMode = 1 Or mEditMode = 2) And mEditBuf(0, 0).CsrX <> 6 And Not (mEditBuf(0, 0).CsrY = 0) Then
+            mEditBuf(mEditBuf(0, 0).CsrX + 1, mEditBuf(0, 0).CsrY - 1).Down = "D"
+            mEditBuf(mEditBuf(0, 0).CsrX + 1, mEditBuf(0, 0).CsrY).Up = "U"
+
+            Call DspEdtBuf()
+        End If
+    End Sub
+    Private Sub MnuSynOrA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynOrA.Click
+        Call SubSymOr("A")
+    End Sub
+    Private Sub MnuSynOrB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynOrB.Click
+        Call SubSymOr("B")
+    End Sub
+    ''' <summary>
+    ''' Puts a contact in parallel with the cell above: the contact as in MnuSymA_Click, plus the
+    ''' vertical links to the row above on both its edges. Row 0 has no row above it.
+    ''' </summary>
+    Private Sub SubSymOr(ByVal SYM As String)
+        If (mEditMode = 1 Or mEditMode = 2) And Not (mEditBuf(0, 0).CsrX = 6) And Not (mEditBuf(0, 0).CsrY = 0) Then
+            mEditBuf(mEditBuf(0, 0).CsrX, mEditBuf(0, 0).CsrY).Sym = SYM
+            mEditBuf(mEditBuf(0, 0).CsrX, mEditBuf(0, 0).CsrY).Right = "R"
+            mEditBuf(mEditBuf(0, 0).CsrX + 1, mEditBuf(0, 0).CsrY).Left = "L"
+            mEditBuf(mEditBuf(0, 0).CsrX, mEditBuf(0, 0).CsrY - 1).Down = "D"
+            mEditBuf(mEditBuf(0, 0).CsrX, mEditBuf(0, 0).CsrY).Up = "U"
+            mEditBuf(mEditBuf(0, 0).CsrX + 1, mEditBuf(0, 0).CsrY - 1).Down = "D"
+            mEditBuf(mEditBuf(0, 0).CsrX + 1, mEditBuf(0, 0).CsrY).Up = "U"
+            Call DspEdtBuf()
+            Call SubIONo_Click()
+        End If
+    End Sub
     Private Sub MnuSymCoil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSymCoil.Click
         If mEditMode = 1 Or mEditMode = 2 Then
             ' A coil is always placed in column 6, whatever the cursor column was.

@@ -132,6 +132,7 @@ Partial Public Class frmLadder
                                 If mSelLadPrg = -1 Then
                                     mSelLadPrg = mCsrLadPrg
                                 End If
+                                LineCsrDown(mSelLadPrg, mViewLadPrg, mLastLadPrg)
                                 DspLadPrg()
                             End If
                     End Select

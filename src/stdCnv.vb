@@ -206,4 +206,184 @@ Module stdCnv
         Loop 
 
     End Sub
+    '／＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼＼
+    '　　　関数定義＞＞＞　ＣｈｋＳｙｎＩＬＰｒｇ
+    '----------------------------------------------------------------------
+    '    機能      : ＩＬプログラム全体の文法チェック
+    '
+    '    返り値    : True   = ＯＫ
+    '                False  = エラー有り
+    '
+    '    機能説明  : ＩＬプログラムを先頭から順に調べ，命令語，Ｉ／Ｏ番号，
+    '                回路の組み立て，［ＭＣＳ］［ＭＣＲ］［ＥＮＤ］の位置，
+    '                ２重コイルをチェックする。空行と"*"で始まる行は読み飛ばす。
+    '                エラーが有れば，エラーコード(200～208)とＩＬプログラムの
+    '                行番号を返して返り値にＦａｌｓｅを返す。
+    '
+    '    読み込み  : ILPRG()       (  ) : ＩＬプログラム配列
+    '                LASTILPRG     (  ) : ＩＬプログラムの次の行
+    '
+    '    書き込み  : ERRCODE       (  ) : エラーコード
+    '                ERRLINE       (  ) : エラー行番号(ＩＬプログラムの行)
+    '----------------------------------------------------------------------
+    Public Function ChkSynILPrg(ILPRG() As String, ByRef LASTILPRG As Integer, ByRef ERRCODE As Integer, ByRef ERRLINE As Integer) As Boolean
+        Dim W1, W2, W3 As String
+        Dim I, LASTLINE, STACKS, MCSLINE, CODE As Integer
+        Dim CONTACT, OUTPUT, ENDED As Boolean
+        Dim OUTLINE As New Dictionary(Of String, Integer)
+        Dim OUTCLINE(127), CLRCLINE(127) As Integer
+
+        LASTLINE = -1
+        MCSLINE = -1
+        For I = 0 To 127
+            OUTCLINE(I) = -1
+            CLRCLINE(I) = -1
+        Next
+        ChkSynILPrg = False
+        ERRLINE = 0
+        For I = 0 To LASTILPRG - 1
+            If ILPRG(I) <> "" And Mid(ILPRG(I), 1, 1) <> gILPrgCmnt Then
+                LASTLINE = I
+                ERRLINE = I
+                W1 = Read1stWord(ILPRG(I))
+                W2 = Read2ndWord(ILPRG(I))
+                W3 = Read3rdWord(ILPRG(I))
+                CODE = 0
+                ' 命令語とＩ／Ｏ番号，設定値，引数
+                Select Case W1
+                    Case "LD", "LDNOT", "AND", "ANDNOT", "OR", "ORNOT"
+                        If Not ChkSynILAdr(W2, "MSTC") Or W3 <> "" Then CODE = 201
+                    Case "OUT", "SET", "RES"
+                        If Not ChkSynILAdr(W2, "MS") Then
+                            CODE = 201
+                        ElseIf W1 = "OUT" And W2 = "S020" Then
+                            If Mid(W3, 1, 1) <> "M" Or Not TestHex3Chars7FF(Mid(W3, 2)) Then CODE = 201
+                        ElseIf W1 = "OUT" And (W2 = "S030" Or W2 = "S032" Or W2 = "S034" Or W2 = "S035") Then
+                            If Mid(W3, 1, 1) <> "W" Or Not TestHex3Chars7FF(Mid(W3, 2)) Then CODE = 201
+                        ElseIf W1 = "OUT" And (W2 = "S031" Or W2 = "S033") Then
+                            If W3 = "" Or Not TestDecHex5Chars65535(W3) Then CODE = 201
+                        ElseIf W3 <> "" Then
+                            CODE = 201
+                        End If
+                    Case "OUTT", "OUTC"
+                        If Not ChkSynILAdr(W2, Mid(W1, 4, 1)) Or W3 = "" Or Not TestDec5Chars65535(W3) Then CODE = 201
+                    Case "CLRC"
+                        If Not ChkSynILAdr(W2, "C") Or W3 <> "" Then CODE = 201
+                    Case "ANDSTACK", "ORSTACK", "MCS", "MCR", "END"
+                        If W2 <> "" Then CODE = 201
+                    Case Else
+                        CODE = 202
+                End Select
+                ' ［ＥＮＤ］の後に命令語があってはならない
+                If ENDED Then CODE = 205
+                If CODE <> 0 Then
+                    ERRCODE = CODE
+                    Exit Function
+                End If
+                ' 回路の組み立て
+                Select Case W1
+                    Case "LD", "LDNOT"
+                        ' 出力，ＭＣＲ，ＥＮＤの後の接点から新しい回路が始まる
+                        If CONTACT Then
+                            STACKS = STACKS + 1
+                            If STACKS > 8 Then CODE = 202
+                        Else
+                            CONTACT = True
+                            STACKS = 0
+                        End If
+                    Case "AND", "ANDNOT", "OR", "ORNOT"
+                        If Not CONTACT Then CODE = 203
+                    Case "ANDSTACK", "ORSTACK"
+                        If Not CONTACT Or STACKS = 0 Then
+                            CODE = 202
+                        Else
+                            STACKS = STACKS - 1
+                        End If
+                    Case "MCR", "END"
+                        If CONTACT Then
+                            CODE = 203
+                        ElseIf W1 = "MCR" And MCSLINE = -1 Then
+                            CODE = 204
+                        ElseIf W1 = "MCR" Then
+                            MCSLINE = -1
+                        ElseIf MCSLINE <> -1 Then
+                            ERRLINE = MCSLINE
+                            CODE = 204
+                        Else
+                            ENDED = True
+                        End If
+                        OUTPUT = False
+                    Case Else
+                        ' 出力が続く場合は分岐コイル
+                        If Not CONTACT And Not OUTPUT Then
+                            CODE = 203
+                        ElseIf STACKS <> 0 Then
+                            CODE = 202
+                        End If
+                        CONTACT = False
+                        OUTPUT = True
+                End Select
+                ' ２重コイル
+                If CODE = 0 Then
+                    Select Case W1
+                        Case "OUT"
+                            If W2 = "S020" Or Mid(W2, 1, 3) = "S03" Then
+                            ElseIf OUTLINE.ContainsKey(W2) Then
+                                CODE = 208
+                            Else
+                                OUTLINE.Add(W2, I)
+                            End If
+                        Case "OUTT"
+                            If OUTLINE.ContainsKey(W2) Then CODE = 207 Else OUTLINE.Add(W2, I)
+                        Case "OUTC"
+                            If OUTCLINE(Val("&H" & Mid(W2, 2))) <> -1 Then CODE = 206 Else OUTCLINE(Val("&H" & Mid(W2, 2))) = I
+                        Case "CLRC"
+                            If CLRCLINE(Val("&H" & Mid(W2, 2))) <> -1 Then CODE = 206 Else CLRCLINE(Val("&H" & Mid(W2, 2))) = I
+                        Case "MCS"
+                            If MCSLINE = -1 Then MCSLINE = I
+                    End Select
+                End If
+                If CODE <> 0 Then
+                    ERRCODE = CODE
+                    Exit Function
+                End If
+            End If
+        Next
+        ' 最後まで調べて分かるエラー
+        ERRLINE = LASTLINE
+        If LASTLINE = -1 Then
+            ERRLINE = 0
+            ERRCODE = 200
+            Exit Function
+        End If
+        If CONTACT Then
+            ERRCODE = 203
+            Exit Function
+        End If
+        If Not ENDED Then
+            ERRCODE = 205
+            Exit Function
+        End If
+        ' カウンタと［ＣＬＲ］の対
+        ERRLINE = LASTILPRG
+        For I = 0 To 127
+            If (OUTCLINE(I) = -1) <> (CLRCLINE(I) = -1) Then
+                ERRLINE = Lower(ERRLINE, Higher(OUTCLINE(I), CLRCLINE(I)))
+            End If
+        Next
+        If ERRLINE <> LASTILPRG Then
+            ERRCODE = 206
+            Exit Function
+        End If
+        ERRCODE = 0
+        ERRLINE = 0
+        ChkSynILPrg = True
+    End Function
+    ''' <summary>
+    ''' True when ADR is a normalised I/O number whose letter is one of KINDS, in the ranges of
+    ''' NrmIOAdr2.
+    ''' </summary>
+    Private Function ChkSynILAdr(ADR As String, KINDS As String) As Boolean
+        ChkSynILAdr = ADR <> "" And InStr(KINDS, Mid(ADR, 1, 1)) > 0 And NrmIOAdr2(ADR) = ADR
+    End Function
 End Module

@@ -421,6 +421,73 @@ Partial Module stdCnvCirc
             Next Cnt2
         Next Cnt1
     End Function
+    Private Function NrmLadScr2(AA(,) As uRealLadCell) As Boolean
+        NrmLadScr2 = False
+        For Cnt1 As Integer = 1 To 6
+            For Cnt2 As Integer = 0 To 5
+                ' A vertical link whose lower or upper end touches nothing else leads nowhere and
+                ' is removed at both ends.
+                If (AA(Cnt1, Cnt2).Down = "D") _
+                        And (AA(Cnt1, Cnt2 + 1).Up = "U") _
+                        And (((AA(Cnt1, Cnt2 + 1).Sym = "S") _
+                            And (AA(Cnt1, Cnt2 + 1).Left = "N") _
+                            And (AA(Cnt1, Cnt2 + 1).Down = "N")) _
+                        Or ((AA(Cnt1, Cnt2).Sym = "S") _
+                            And (AA(Cnt1, Cnt2).Left = "N") _
+                            And (AA(Cnt1, Cnt2).Up = "N"))) _
+                    Then
+                    AA(Cnt1, Cnt2).Down = "N"
+                    AA(Cnt1, Cnt2 + 1).Up = "N"
+                    NrmLadScr2 = True
+                End If
+            Next Cnt2
+        Next Cnt1
+    End Function
+    Private Function NrmLadScr3(AA(,) As uRealLadCell) As Boolean
+        NrmLadScr3 = False
+        For Cnt1 As Integer = 0 To 5
+            For Cnt2 As Integer = 0 To 5
+                ' Two parallel lines that meet at the next column are folded into one link at
+                ' their own column; the lower line is cleared. The link left at Cnt1 + 1 is
+                ' removed by NrmLadScr2.
+                If (AA(Cnt1, Cnt2).Sym = "L") _
+                        And (AA(Cnt1, Cnt2 + 1).Sym = "L") _
+                        And (AA(Cnt1 + 1, Cnt2).Down = "D") _
+                        And (AA(Cnt1 + 1, Cnt2 + 1).Up = "U") _
+                        And (AA(Cnt1 + 1, Cnt2 + 1).Down = "N") _
+                    Then
+                    AA(Cnt1, Cnt2).Down = "D"
+                    AA(Cnt1, Cnt2 + 1).Up = "U"
+                    AA(Cnt1, Cnt2 + 1).Sym = "S"
+                    AA(Cnt1, Cnt2 + 1).Right = "N"
+                    AA(Cnt1, Cnt2 + 1).Addr = ""
+                    AA(Cnt1 + 1, Cnt2 + 1).Left = "N"
+                    NrmLadScr3 = True
+                End If
+            Next Cnt2
+        Next Cnt1
+    End Function
+    Private Function NrmLadScr4(AA(,) As uRealLadCell) As Boolean
+        NrmLadScr4 = False
+        For Cnt1 As Integer = 0 To 5
+            For Cnt2 As Integer = 0 To 6
+                ' A line into an empty cell with no vertical link leads nowhere and is removed.
+                ' Row 0's line into the coil column stays, so a rung without a coil still
+                ' reports 123.
+                If Not ((Cnt1 = 5) And (Cnt2 = 0)) _
+                        And (AA(Cnt1, Cnt2).Sym = "L") _
+                        And (AA(Cnt1 + 1, Cnt2).Sym = "S") _
+                        And (AA(Cnt1 + 1, Cnt2).Up = "N") _
+                        And (AA(Cnt1 + 1, Cnt2).Down = "N") _
+                    Then
+                    AA(Cnt1, Cnt2).Sym = "S"
+                    AA(Cnt1, Cnt2).Right = "N"
+                    AA(Cnt1 + 1, Cnt2).Left = "N"
+                    NrmLadScr4 = True
+                End If
+            Next Cnt2
+        Next Cnt1
+    End Function
     ''' <summary>
     ''' Applies to all 49 cells, including those the checks do not read.
     ''' </summary>
@@ -463,6 +530,44 @@ Partial Module stdCnvCirc
                     AA(Cnt1 + 1, Cnt2).Addr = ""
                     ShrLadScr1 = True
                 Else
+                End If
+            Next Cnt2
+        Next Cnt1
+    End Function
+    Private Function ShrLadScr2(AA(,) As uRealLadCell) As Boolean
+        ShrLadScr2 = False
+        For Cnt1 As Integer = 0 To 5
+            For Cnt2 As Integer = 0 To 5
+                ' Two parallel contacts linked on both edges, with no further branch below, are
+                ' folded into the upper cell's Addr. Example: upper A "M001", lower A "M010" gives
+                ' "M001/LD M010/ORSTACK", and the lower cell is cleared.
+                If ((AA(Cnt1, Cnt2).Sym = "A") _
+                            Or (AA(Cnt1, Cnt2).Sym = "B")) _
+                        And ((AA(Cnt1, Cnt2 + 1).Sym = "A") _
+                            Or (AA(Cnt1, Cnt2 + 1).Sym = "B")) _
+                        And (AA(Cnt1, Cnt2).Down = "D") _
+                        And (AA(Cnt1, Cnt2 + 1).Up = "U") _
+                        And (AA(Cnt1 + 1, Cnt2).Down = "D") _
+                        And (AA(Cnt1 + 1, Cnt2 + 1).Up = "U") _
+                        And (AA(Cnt1 + 1, Cnt2 + 1).Down = "N") _
+                        And ((Cnt1 = 0) Or (AA(Cnt1, Cnt2 + 1).Down = "N")) _
+                    Then
+                    If (AA(Cnt1, Cnt2 + 1).Sym = "A") Then
+                        AA(Cnt1, Cnt2).Addr = AA(Cnt1, Cnt2).Addr _
+                            & "/LD " _
+                            & AA(Cnt1, Cnt2 + 1).Addr _
+                            & "/ORSTACK"
+                    Else
+                        AA(Cnt1, Cnt2).Addr = AA(Cnt1, Cnt2).Addr _
+                            & "/LDNOT " _
+                            & AA(Cnt1, Cnt2 + 1).Addr _
+                            & "/ORSTACK"
+                    End If
+                    AA(Cnt1, Cnt2 + 1).Sym = "S"
+                    AA(Cnt1, Cnt2 + 1).Right = "N"
+                    AA(Cnt1, Cnt2 + 1).Addr = ""
+                    AA(Cnt1 + 1, Cnt2 + 1).Left = "N"
+                    ShrLadScr2 = True
                 End If
             Next Cnt2
         Next Cnt1

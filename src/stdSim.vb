@@ -243,10 +243,8 @@ Module stdSim
                                 If mGRB = 0 Then
                                     mS(47) = True
                                 Else
-                                    ' "/" gives a Double and CUShort rounds it to the nearest
-                                    ' value, with ties going to even. So 7 / 2 gives 4 and 5 / 2
-                                    ' gives 2, not a truncated quotient.
-                                    mS(47) = False : mGRA = CUShort(mGRA / mGRB)
+                                    ' "\" truncates like the converted C, so 7 / 2 gives 3.
+                                    mS(47) = False : mGRA = mGRA \ mGRB
                                 End If
                             End If
                     End Select
