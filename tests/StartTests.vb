@@ -1,0 +1,12 @@
+Public Class StartTests
+    <Fact>
+    Public Sub MainWindowStartsWithEmptyProgram()
+        ' A new default instance, as the start creates it.
+        Global.ldcv2.My.MyProject.Forms.frmLadder = Nothing
+        F.Show()
+        Assert.Equal("未定義.lad - LD Cv2! [ ﾗﾀﾞｰ図 ]読出ﾓｰﾄﾞ", F.Text)
+        Assert.Equal("0", F.Controls("lblLineNo0").Text)
+        Assert.Equal(Drawing.Color.Cyan, LineNoColor(0))
+        Assert.Equal("", F.Controls("lblLineNo1").Text)
+    End Sub
+End Class
