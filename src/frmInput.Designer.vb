@@ -93,6 +93,7 @@ Partial Class frmInput
         Me.Controls.Add(Me.cmdOK)
         Me.Controls.Add(Me.txtAddr)
         Me.Controls.Add(Me.lblAddr)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmInput"

@@ -110,7 +110,7 @@ L999:
         mCsrLadPrg = NowCircTop(mLadPrg, mLastLadPrg, mCsrLadPrg)
         I2 = NextCircTop(mLadPrg, mCsrLadPrg, mLastLadPrg)
         If mEditMode = 0 Then
-            If mCsrLadPrg - 1 <= mLastLadPrg Then
+            If mCsrLadPrg < mLastLadPrg Then
                 Call CngEditMode(1)        '変更モードへ
                 Call CopyOnlyLadPrgToLadScr(mLadPrg, mCsrLadPrg, mLastLadPrg, mEditBuf)
                 Call DrawLeftLineOnScr(mEditBuf)
@@ -394,6 +394,7 @@ L999:
                 End If
                 If CnvLadScrToILScr(mEditBuf, mILIn) Then
                     Call DspEdtBuf()
+                    I2 = FindCircHeight(mEditBuf)                '回路の高さ(行数)を求める
                     If MsgBox("現在表示の回路を書込後、読出モードに戻ります。", _
                     MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
                     My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then

@@ -175,7 +175,7 @@ Public Class frmSimMon
                 wAdrs = InputBox("登録するＩ／Ｏ番号を入力してください。", Me.ProductName, lblAddr(lx).Text)
 
                 ' 正規化を試みる
-                wAdrs = NrmIOAdr(wAdrs)
+                wAdrs = NrmIOAdr2(wAdrs)
                 lblAddr(lx).Text = wAdrs
                 lblAddr(lx).BackColor = Color.Cyan
                 Exit Sub

@@ -62,21 +62,91 @@ Public Class EditTests
 
     <Fact>
     Public Sub LadderCheckPointsAtSecondCoil()
-        InsertRung()
-        Click(F.mnuEditExit, "")
-        Click(F.mnuEditInsMode)
-        Click(F.mnuSymA, "M2")
-        Click(F.mnuSymLine)
-        Click(F.mnuSymCoil, "M10")
-        Click(F.mnuEditExit, "")
-        Click(F.mnuEditInsMode)
-        Click(F.mnuSymLine)
-        Click(F.mnuSymEnd)
-        Click(F.mnuEditExit, "")
+        NewProgram()
+        AddRung("M1", "M10")
+        AddRung("M2", "M10")
+        AddEnd()
         Seen.Clear()
         Click(F.mnuCnvChk, "")
         Assert.Contains("エラー  208", Seen.Single())
         Assert.Equal(Drawing.Color.Cyan, LineNoColor(0))
         Assert.Equal("1", F.Controls("lblLineNo0").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeModeWritesTidiedHeight()
+        NewProgram()
+        AddRung("M1", "M10")
+        Press(Keys.Up)
+        Click(F.mnuEditCngMode)
+        For i = 1 To 3
+            Press(Keys.Right)
+        Next
+        ' A link down to an empty row goes in the conversion, and so does the row.
+        Click(F.mnuSymLeftDown)
+        Click(F.mnuEditExit, "")
+        Assert.Equal("", F.Controls("lblLineNo2").Text)
+        Press(Keys.Down)
+        AddEnd()
+        Seen.Clear()
+        Click(F.mnuCnvChk, "")
+        Assert.Contains("エラーはありません。", Seen.Single())
+    End Sub
+
+    ''' <summary>Shift+↓, Shift+↑: the cursor's row alone selected.</summary>
+    Private Shared Sub SelectCursorRow()
+        Press(Keys.Shift Or Keys.Down)
+        Press(Keys.Shift Or Keys.Up)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteCopyPasteAndCutCircuits()
+        NewProgram()
+        AddRung("M1", "M10")
+        AddRung("M2", "M20")
+        AddRung("M3", "M30")
+        Seen.Clear()
+        Click(F.mnuEditDelete)
+        Assert.Contains("回路が指定されていません。", Seen.Single())
+        Click(F.mnuDispTop)
+        Click(F.mnuEditDelete, "")
+        Assert.Equal("M002 M003", Contacts())
+        Press(Keys.Shift Or Keys.Down)
+        Click(F.mnuEditCopy)
+        Click(F.mnuEditPaste, "")
+        Assert.Equal("M002 M003 M002 M003", Contacts())
+        SelectCursorRow()
+        Click(F.mnuEditCut, "")
+        Assert.Equal("M003 M002 M003", Contacts())
+        Press(Keys.Down)
+        Click(F.mnuEditPaste, "")
+        Assert.Equal("M003 M002 M002 M003", Contacts())
+    End Sub
+
+    <Fact>
+    Public Sub PasteRefusesClipFileWithWrongSum()
+        NewProgram()
+        AddRung("M1", "M10")
+        Press(Keys.Up)
+        SelectCursorRow()
+        Click(F.mnuEditCopy)
+        Dim clip = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmLadder).Assembly.Location), "temp.clp")
+        IO.File.WriteAllText(clip, IO.File.ReadAllText(clip).Replace("#SUM=", "#SUM=9"))
+        Seen.Clear()
+        Click(F.mnuEditPaste, "")
+        Assert.Equal("M001", Contacts())
+        Assert.Empty(Seen)
+    End Sub
+
+    <Fact>
+    Public Sub SearchAndGoToLineMoveTheCursor()
+        NewProgram()
+        AddRung("M1", "M10")
+        AddRung("M2", "M20")
+        AddRung("M3", "M30")
+        Click(F.mnuDispIONo, "m20")
+        Assert.Equal("1", CursorRow())
+        Click(F.mnuDispLineNo, "2")
+        Assert.Equal("2", CursorRow())
     End Sub
 End Class

@@ -9,4 +9,18 @@ Public Class StartTests
         Assert.Equal(Drawing.Color.Cyan, LineNoColor(0))
         Assert.Equal("", F.Controls("lblLineNo1").Text)
     End Sub
+
+    <Fact>
+    Public Sub AboutBoxShowsProductAndVersion()
+        Dim product = "", version = ""
+        Click(F.mnuHelpAbout,
+              Sub(d As frmAbout)
+                  product = d.lblProguctName.Text
+                  version = d.lblVersion.Text
+                  d.cmdOK.PerformClick()
+              End Sub)
+        Dim asm = GetType(frmLadder).Assembly
+        Assert.Contains(asm.GetCustomAttributes(GetType(Reflection.AssemblyProductAttribute), False).Cast(Of Reflection.AssemblyProductAttribute).Single().Product, product)
+        Assert.Equal("  Version " & asm.GetName().Version.Major & "." & asm.GetName().Version.Minor, version)
+    End Sub
 End Class
