@@ -170,9 +170,11 @@ Public Class frmCmnt
             If EOF(1) Then Exit For
 
             strinp = LineInput(1)
+            If Trim(strinp) = "" Then Continue For
             ' IndexOf is 0-based and Mid is 1-based, so for "X001,abc" IndexOf gives 4, the
-            ' address is Mid(s,1,4) = "X001" and the comment is Mid(s,6) = "abc". A line with no
-            ' comma makes the length -1, Mid raises an error, and ErrorHandle stops the import.
+            ' address is Mid(s,1,4) = "X001" and the comment is Mid(s,6) = "abc". Any other line
+            ' with no comma makes the length -1, Mid raises an error, and ErrorHandle stops the
+            ' import.
             adr = Mid(strinp, 1, strinp.IndexOf(","))
             cmnt = Mid(strinp, strinp.IndexOf(",") + 2)
             ' Blank lines and lines with an empty comment are skipped without a message.

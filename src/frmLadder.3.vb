@@ -434,6 +434,8 @@ Partial Public Class frmLadder
                     Exit Sub
                 Case MsgBoxResult.Yes
                     SubFileSave()
+                    ' A cancelled or failed save leaves the flag set and the program as it is.
+                    If gCngLadPrgFlag Then Exit Sub
                 Case Else
             End Select
         End If
@@ -464,7 +466,8 @@ Partial Public Class frmLadder
                 Select Case MsgBox("プログラムの内容が変更されています。" + vbCrLf + "変更を保存しますか？" _
                                    , vbYesNo + vbQuestion + vbDefaultButton1, My.Application.Info.ProductName.ToString())
                     Case MsgBoxResult.Yes
-                        SubFileSaveAs()
+                        SubFileSave()
+                        If gCngLadPrgFlag Then Exit Sub
                     Case Else
                 End Select
             End If
@@ -478,7 +481,8 @@ Partial Public Class frmLadder
             gNowLadFileName = FILE_NAME
         End If
 
-        ' File number 1 is also used by SubFileSaveAs.
+        ' File number 1 is also used by SubFileSaveAs. A file cut short is taken as corrupt.
+        On Error GoTo L0
         FileOpen(1, gNowLadFileName, OpenMode.Input)
 
         buf = LineInput(1)
@@ -574,6 +578,7 @@ Partial Public Class frmLadder
         End If
 
         ' Any format mismatch after the header ends here.
+L0:
         MsgBox("ファイルが壊れているか、プログラムファイルではありません。" _
                , vbExclamation, My.Application.Info.ProductName.ToString())
 

@@ -194,13 +194,14 @@ L999:
                 Next
             Next
             mLastLadClp = mLastCross - mTopCross + 1
+            ' The rows are removed only once the clip file holds them.
+            If Not WriteClpFile() Then GoTo L999
             ' Rows from mLastCross + 1 onward move up by the selection height; for example,
             ' selecting rows 4..6 copies 3 rows and shifts row 7 to row 4.
             Call TrnsLadPrg(mLadPrg, mLastLadPrg, mLastCross + 1, -(mLastCross - mTopCross + 1))
             mSelLadPrg = -1
             mCsrLadPrg = mTopCross
             Call DspLadPrg()
-            Call WriteClpFile()
         End If
 L999:
     End Sub
@@ -283,9 +284,9 @@ L999:
             Call DspLadPrg()
         End If
     End Sub
-    Private Sub WriteClpFile()
+    Private Function WriteClpFile() As Boolean
         ' Errors while writing skip straight to FileClose, so a failed write leaves a partial clip
-        ' file that ReadClpFile should reject on the checksum.
+        ' file that ReadClpFile should reject on the checksum, and the result False.
         On Error GoTo L999
         Dim I1, I2 As Integer
         Dim mSumCode As Long
@@ -313,9 +314,12 @@ L999:
         ' The "#SUM=" line is not passed to CalcSum itself; ReadClpFile compares its value against
         ' the sum of all lines before it.
         Print(1, "#SUM=" & Trim(Str(mSumCode)) & vbCrLf)
+        WriteClpFile = True
 L999:
         FileClose(1)
-    End Sub
+        If Not WriteClpFile Then MsgBox("クリップファイルに書き込めません。", _
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+    End Function
 
     Private Function ReadClpFile() As Boolean
         ' Any read error, such as a missing clip file or a file with fewer lines than "#SIZE="

@@ -388,7 +388,7 @@ Partial Public Class frmLadder
         ' cursor row itself is checked last.
         For wLadY = mCsrLadPrg + 1 To mLastLadPrg - 1
             For wLadX = 0 To 6
-                If PickOutIONumber(mLadPrg(wLadX, wLadY).Addr) = wWorkIO Then
+                If wWorkIO <> "" And PickOutIONumber(mLadPrg(wLadX, wLadY).Addr) = wWorkIO Then
                     mCsrLadPrg = wLadY
                     mViewLadPrg = NowCircTop(mLadPrg, mLastLadPrg, mCsrLadPrg)
                     mSelLadPrg = -1
@@ -399,7 +399,7 @@ Partial Public Class frmLadder
         Next wLadY
         For wLadY = 0 To mCsrLadPrg
             For wLadX = 0 To 6
-                If PickOutIONumber(mLadPrg(wLadX, wLadY).Addr) = wWorkIO Then
+                If wWorkIO <> "" And PickOutIONumber(mLadPrg(wLadX, wLadY).Addr) = wWorkIO Then
                     mCsrLadPrg = wLadY
                     mViewLadPrg = NowCircTop(mLadPrg, mLastLadPrg, mCsrLadPrg)
                     mSelLadPrg = -1

@@ -177,7 +177,7 @@ Public Class frmSimMon
                 ' 正規化を試みる
                 wAdrs = NrmIOAdr2(wAdrs)
                 lblAddr(lx).Text = wAdrs
-                lblAddr(lx).BackColor = Color.Cyan
+                If wAdrs <> "" Then lblAddr(lx).BackColor = Color.Cyan
                 Exit Sub
             End If
         Next lx

@@ -221,14 +221,14 @@ Partial Module stdCnvCirc
         ChkLadScr7 = True
         For Cnt1 As Integer = 0 To 6
             For Cnt2 As Integer = 0 To 6
-                If (AA(Cnt1, Cnt2).Up = "U") _
-                            And (AA(Cnt1, Cnt2).Up = "N") _
-                        Or (AA(Cnt1, Cnt2).Down = "D") _
-                            And (AA(Cnt1, Cnt2).Down = "N") _
-                        Or (AA(Cnt1, Cnt2).Left = "L") _
-                            And (AA(Cnt1, Cnt2).Left = "N") _
-                        Or (AA(Cnt1, Cnt2).Right = "R") _
-                            And (AA(Cnt1, Cnt2).Right = "N") _
+                If (AA(Cnt1, Cnt2).Up <> "U") _
+                            And (AA(Cnt1, Cnt2).Up <> "N") _
+                        Or (AA(Cnt1, Cnt2).Down <> "D") _
+                            And (AA(Cnt1, Cnt2).Down <> "N") _
+                        Or (AA(Cnt1, Cnt2).Left <> "L") _
+                            And (AA(Cnt1, Cnt2).Left <> "N") _
+                        Or (AA(Cnt1, Cnt2).Right <> "R") _
+                            And (AA(Cnt1, Cnt2).Right <> "N") _
                     Then
                     ChkLadScr7 = False
                     AA(0, 0).Code = 107

@@ -275,11 +275,11 @@ Module stdLibrary
         'ASCII=126以下＋ｶﾀｶﾅ+'-'は０５０７追加　かなのための削除コード
         iLN = 0
         For iWK = 0 To Len(SRG) - 1
-            ' Width rule: code below 126 or half-width katakana (65377 to 65439) takes one column,
+            ' Width rule: code 126 or below or half-width katakana (65377 to 65439) takes one column,
             ' anything else two. The loop always exits at 11 or 12 columns, so the result never
             ' goes past 12.
             iASC = AscW(SRG.Substring(iWK, 1))
-            If iASC < 126 Or 65377 <= iASC And iASC <= 65439 Then
+            If iASC <= 126 Or 65377 <= iASC And iASC <= 65439 Then
                 iLN += 1
             Else
                 iLN += 2
@@ -297,7 +297,7 @@ Module stdLibrary
                 ' At 11 columns a narrow next character fills column 12 exactly; a wide one would
                 ' overflow, so it is dropped and a space pads to 12.
                 last = AscW(SRG.Substring(iWK + 1, 1))
-                If last < 126 Or 65377 <= last And last <= 65439 Then
+                If last <= 126 Or 65377 <= last And last <= 65439 Then
                     SS = SRG.Substring(0, iWK + 2)  'SSを取り出し
                     TrmHan12 = SS
                     Exit Function

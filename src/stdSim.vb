@@ -156,6 +156,7 @@ Module stdSim
         For I% = 0 To gMaxW : mW(I) = 0 : Next I 'W000-2047 =0
         For I% = 0 To gMaxW : mS20Old(I) = False : mS20New(I) = False : Next I
         mGRA = 0 : mGRB = 0 : mTmp = 0
+        mS0Old = False : mS0New = False
     End Sub
 
     ''' <summary>

@@ -23,7 +23,8 @@ Public Class CmntTests
               End Sub,
               csv)
         Assert.Equal({"M001,START       "}, IO.File.ReadAllLines(csv))
-        IO.File.WriteAllText(csv, "M10,LAMP" & vbCrLf)
+        ' A blank line between two lines is passed over.
+        IO.File.WriteAllText(csv, "M1,START" & vbCrLf & vbCrLf & "M10,LAMP" & vbCrLf)
         Click(F.mnuEditCmnt,
               Sub(d As frmCmnt)
                   d.mnuEditImport.PerformClick()

@@ -121,6 +121,19 @@ Public Class EditTests
         Press(Keys.Down)
         Click(F.mnuEditPaste, "")
         Assert.Equal("M003 M002 M002 M003", Contacts())
+        ' A clip file that cannot be written leaves the circuit in place.
+        Dim clip = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmLadder).Assembly.Location), "temp.clp")
+        IO.File.Delete(clip)
+        IO.Directory.CreateDirectory(clip)
+        Try
+            SelectCursorRow()
+            Seen.Clear()
+            Click(F.mnuEditCut, "", "")
+            Assert.Equal(2, Seen.Count)
+            Assert.Equal("M003 M002 M002 M003", Contacts())
+        Finally
+            IO.Directory.Delete(clip)
+        End Try
     End Sub
 
     <Fact>

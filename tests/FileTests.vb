@@ -14,6 +14,13 @@ Public Class FileTests
         Assert.Equal("LD M001, OUT M010", ViewerIL())
         Press(Keys.Down)
         Assert.Equal("LD M002, OUT M020", ViewerIL())
+        ' A file cut short is refused, and its file number is free again for the next open.
+        Dim cut = TempPath("短い.lad")
+        IO.File.WriteAllLines(cut, IO.File.ReadAllLines(file).Take(5))
+        Seen.Clear()
+        Click(F.mnuFileOpen, cut, "")
+        Assert.Contains("ファイルが壊れているか", Seen(1))
+        Assert.Equal("", Contacts())
         ' A sum that does not match asks; No leaves an empty program.
         Dim text = IO.File.ReadAllText(file)
         Dim sumAt = text.IndexOf("#SUM=") + 5
@@ -23,6 +30,20 @@ Public Class FileTests
         Assert.Contains("サム値が異常です。", Seen(1))
         Assert.Equal("", Contacts())
         Assert.StartsWith("未定義.lad - ", F.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CancelledSaveKeepsChangedProgram()
+        NewProgram()
+        AddRung("M1", "M10")
+        Dim file = IO.Path.Combine(Environment.CurrentDirectory, "未定義.lad")
+        IO.File.Delete(file)
+        Seen.Clear()
+        Click(F.mnuFileOpen, "!Yes", "!Cancel")
+        Assert.Equal("LD Cv2! [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ] ", Seen(1))
+        Assert.False(IO.File.Exists(file))
+        Click(F.mnuFileNew, "!Yes", "!Cancel")
+        Assert.Equal("M001", Contacts())
     End Sub
 
     <Fact>

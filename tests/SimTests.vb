@@ -72,8 +72,10 @@ Public Class SimTests
     <Fact>
     Public Sub TimerCountsChangesOfS000AndResetsWhenOff()
         Load("LD M001", "OUTT T001 2", "END")
-        ' A scan with the input off first, so the count starts at 0 whatever S000 did before.
+        ' S000 left on by the last run does not count in the first scan of the next.
+        WriteBit("S000", True)
         Scan()
+        InitPlc()
         WriteBit("M001", True)
         Scan()
         Assert.Equal(0L, ReadWord("T001"))
