@@ -93,6 +93,9 @@ Public Class EditTests
         Assert.Contains("エラーはありません。", Seen.Single())
     End Sub
 
+    ''' <summary>The clip file beside the program.</summary>
+    Private Shared ReadOnly Clip As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmLadder).Assembly.Location), "temp.clp")
+
     ''' <summary>Shift+↓, Shift+↑: the cursor's row alone selected.</summary>
     Private Shared Sub SelectCursorRow()
         Press(Keys.Shift Or Keys.Down)
@@ -122,7 +125,6 @@ Public Class EditTests
         Click(F.mnuEditPaste, "")
         Assert.Equal("M003 M002 M002 M003", Contacts())
         ' A clip file that cannot be written leaves the circuit in place.
-        Dim clip = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmLadder).Assembly.Location), "temp.clp")
         IO.File.Delete(clip)
         IO.Directory.CreateDirectory(clip)
         Try
@@ -143,7 +145,6 @@ Public Class EditTests
         Press(Keys.Up)
         SelectCursorRow()
         Click(F.mnuEditCopy)
-        Dim clip = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmLadder).Assembly.Location), "temp.clp")
         IO.File.WriteAllText(clip, IO.File.ReadAllText(clip).Replace("#SUM=", "#SUM=9"))
         Seen.Clear()
         Click(F.mnuEditPaste, "")
