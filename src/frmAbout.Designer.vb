@@ -24,7 +24,7 @@ Partial Class frmAbout
     Private Sub InitializeComponent()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
-        Me.lblProguctName = New System.Windows.Forms.Label()
+        Me.lblProductName = New System.Windows.Forms.Label()
         Me.lblVersion = New System.Windows.Forms.Label()
         Me.lblCopyright = New System.Windows.Forms.Label()
         Me.lblMsg = New System.Windows.Forms.Label()
@@ -51,14 +51,14 @@ Partial Class frmAbout
         Me.PictureBox1.TabIndex = 1
         Me.PictureBox1.TabStop = False
         '
-        'lblProguctName
+        'lblProductName
         '
-        Me.lblProguctName.AutoSize = True
-        Me.lblProguctName.Location = New System.Drawing.Point(64, 8)
-        Me.lblProguctName.Name = "lblProguctName"
-        Me.lblProguctName.Size = New System.Drawing.Size(49, 12)
-        Me.lblProguctName.TabIndex = 2
-        Me.lblProguctName.Text = "(製品名)"
+        Me.lblProductName.AutoSize = True
+        Me.lblProductName.Location = New System.Drawing.Point(64, 8)
+        Me.lblProductName.Name = "lblProductName"
+        Me.lblProductName.Size = New System.Drawing.Size(49, 12)
+        Me.lblProductName.TabIndex = 2
+        Me.lblProductName.Text = "(製品名)"
         '
         'lblVersion
         '
@@ -106,7 +106,7 @@ Partial Class frmAbout
         Me.Controls.Add(Me.lblMsg)
         Me.Controls.Add(Me.lblCopyright)
         Me.Controls.Add(Me.lblVersion)
-        Me.Controls.Add(Me.lblProguctName)
+        Me.Controls.Add(Me.lblProductName)
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.cmdOK)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
@@ -123,7 +123,7 @@ Partial Class frmAbout
 
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents lblProguctName As System.Windows.Forms.Label
+    Friend WithEvents lblProductName As System.Windows.Forms.Label
     Friend WithEvents lblVersion As System.Windows.Forms.Label
     Friend WithEvents lblCopyright As System.Windows.Forms.Label
     Friend WithEvents lblMsg As Label

@@ -3,7 +3,7 @@ Public Class frmAbout
     Private Sub FrmAbout_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = My.Application.Info.ProductName.ToString & "[ﾊﾞｰｼﾞｮﾝ情報]"
-        lblProguctName.Text = My.Application.Info.Title.ToString & " " & My.Application.Info.ProductName.ToString & " " & My.Application.Info.Description.ToString
+        lblProductName.Text = My.Application.Info.Title.ToString & " " & My.Application.Info.ProductName.ToString & " " & My.Application.Info.Description.ToString
         lblVersion.Text = "  Version " & My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString
         lblCopyright.Text = My.Application.Info.Copyright.ToString
         lblMsg.Text = "このソフトウェアは「フリーソフト」です。"

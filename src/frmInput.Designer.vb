@@ -25,7 +25,7 @@ Partial Class frmInput
         Me.lblAddr = New System.Windows.Forms.Label()
         Me.txtAddr = New System.Windows.Forms.TextBox()
         Me.cmdOK = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.cmdCancel = New System.Windows.Forms.Button()
         Me.lblCmnt = New System.Windows.Forms.Label()
         Me.txtCmnt = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
@@ -56,14 +56,14 @@ Partial Class frmInput
         Me.cmdOK.Text = "OK"
         Me.cmdOK.UseVisualStyleBackColor = True
         '
-        'Button1
+        'cmdCancel
         '
-        Me.Button1.Location = New System.Drawing.Point(120, 56)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(64, 24)
-        Me.Button1.TabIndex = 40
-        Me.Button1.Text = "ｷｬﾝｾﾙ"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.cmdCancel.Location = New System.Drawing.Point(120, 56)
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Size = New System.Drawing.Size(64, 24)
+        Me.cmdCancel.TabIndex = 40
+        Me.cmdCancel.Text = "ｷｬﾝｾﾙ"
+        Me.cmdCancel.UseVisualStyleBackColor = True
         '
         'lblCmnt
         '
@@ -89,7 +89,7 @@ Partial Class frmInput
         Me.ControlBox = False
         Me.Controls.Add(Me.txtCmnt)
         Me.Controls.Add(Me.lblCmnt)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.cmdCancel)
         Me.Controls.Add(Me.cmdOK)
         Me.Controls.Add(Me.txtAddr)
         Me.Controls.Add(Me.lblAddr)
@@ -106,7 +106,7 @@ Partial Class frmInput
     Friend WithEvents lblAddr As System.Windows.Forms.Label
     Friend WithEvents txtAddr As System.Windows.Forms.TextBox
     Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents lblCmnt As System.Windows.Forms.Label
     Friend WithEvents txtCmnt As System.Windows.Forms.TextBox
 End Class

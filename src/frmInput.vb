@@ -7,7 +7,7 @@ Public Class frmInput
         gAddrOfCmntInpBox = ""
     End Sub
 
-    Private Sub CmdWrite_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+    Private Sub CmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         Dim buf As String
         If NrmIOAdr(Trim(txtAddr.Text)) = "" Then
             MsgBox("Ｉ／Ｏ番号に誤りがあります。", MsgBoxStyle.Exclamation, Me.ProductName)
@@ -29,7 +29,7 @@ Public Class frmInput
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub CmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
         gAddrOfCmntInpBox = ""
         Me.Close()
     End Sub

@@ -37,9 +37,9 @@ Partial Class frmLadder
         Me.mnuEditExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSym = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSymA = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuSynOrA = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSymOrA = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSymB = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuSynOrB = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSymOrB = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuSymLine = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSymShortLine = New System.Windows.Forms.ToolStripMenuItem()
@@ -283,7 +283,7 @@ Partial Class frmLadder
         '
         'mnuSym
         '
-        Me.mnuSym.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuSymA, Me.mnuSynOrA, Me.mnuSymB, Me.mnuSynOrB, Me.ToolStripMenuItem8, Me.mnuSymLine, Me.mnuSymShortLine, Me.mnuSymLeftDown, Me.mnuSymRightUp, Me.ToolStripMenuItem9, Me.mnuSymCoil, Me.ToolStripMenuItem10, Me.mnuSymIONo, Me.ToolStripMenuItem11, Me.mnuSymCntClear, Me.mnuSymSet, Me.mnuSymRes, Me.mnuSymMCS, Me.mnuSymMCR, Me.mnuSymEnd, Me.ToolStripMenuItem12, Me.mnuSymClearCell, Me.mnuSymClearLeftDown, Me.mnuSymClearScr})
+        Me.mnuSym.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuSymA, Me.mnuSymOrA, Me.mnuSymB, Me.mnuSymOrB, Me.ToolStripMenuItem8, Me.mnuSymLine, Me.mnuSymShortLine, Me.mnuSymLeftDown, Me.mnuSymRightUp, Me.ToolStripMenuItem9, Me.mnuSymCoil, Me.ToolStripMenuItem10, Me.mnuSymIONo, Me.ToolStripMenuItem11, Me.mnuSymCntClear, Me.mnuSymSet, Me.mnuSymRes, Me.mnuSymMCS, Me.mnuSymMCR, Me.mnuSymEnd, Me.ToolStripMenuItem12, Me.mnuSymClearCell, Me.mnuSymClearLeftDown, Me.mnuSymClearScr})
         Me.mnuSym.Name = "mnuSym"
         Me.mnuSym.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
         Me.mnuSym.Size = New System.Drawing.Size(87, 20)
@@ -296,12 +296,12 @@ Partial Class frmLadder
         Me.mnuSymA.Size = New System.Drawing.Size(196, 22)
         Me.mnuSymA.Text = "Ａ接点"
         '
-        'mnuSynOrA
+        'mnuSymOrA
         '
-        Me.mnuSynOrA.Name = "mnuSynOrA"
-        Me.mnuSynOrA.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F1), System.Windows.Forms.Keys)
-        Me.mnuSynOrA.Size = New System.Drawing.Size(196, 22)
-        Me.mnuSynOrA.Text = "ＯＲ Ａ接点"
+        Me.mnuSymOrA.Name = "mnuSymOrA"
+        Me.mnuSymOrA.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F1), System.Windows.Forms.Keys)
+        Me.mnuSymOrA.Size = New System.Drawing.Size(196, 22)
+        Me.mnuSymOrA.Text = "ＯＲ Ａ接点"
         '
         'mnuSymB
         '
@@ -310,12 +310,12 @@ Partial Class frmLadder
         Me.mnuSymB.Size = New System.Drawing.Size(196, 22)
         Me.mnuSymB.Text = "Ｂ接点"
         '
-        'mnuSynOrB
+        'mnuSymOrB
         '
-        Me.mnuSynOrB.Name = "mnuSynOrB"
-        Me.mnuSynOrB.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F2), System.Windows.Forms.Keys)
-        Me.mnuSynOrB.Size = New System.Drawing.Size(196, 22)
-        Me.mnuSynOrB.Text = "ＯＲ Ｂ接点"
+        Me.mnuSymOrB.Name = "mnuSymOrB"
+        Me.mnuSymOrB.ShortcutKeys = CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F2), System.Windows.Forms.Keys)
+        Me.mnuSymOrB.Size = New System.Drawing.Size(196, 22)
+        Me.mnuSymOrB.Text = "ＯＲ Ｂ接点"
         '
         'ToolStripMenuItem8
         '
@@ -775,9 +775,9 @@ Partial Class frmLadder
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuSym As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSymA As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuSynOrA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymOrA As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSymB As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuSynOrB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSymOrB As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuSymLine As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSymShortLine As System.Windows.Forms.ToolStripMenuItem

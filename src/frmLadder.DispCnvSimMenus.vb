@@ -528,7 +528,7 @@ Partial Public Class frmLadder
     ''' </summary>
     Private Sub MnuCnvRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCnvRun.Click
         ' Static keeps the last chosen file name as the default for the next save dialog.
-        Static gNowAsmFileNameT As String
+        Static wAsmFileName As String
         Dim wCndLad, wCndPrg As Integer
         Dim wLadY As Integer
         Dim wILPrg(12276) As String
@@ -549,30 +549,30 @@ Partial Public Class frmLadder
                     ' instruction list.
                     Select Case gCnvCdt.MPU
                         Case "C言語"
-                            gNowAsmFileNameT = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
+                            wAsmFileName = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
                                                     My.Application.Info.ProductName.ToString & _
                                                 " [ 変換結果の保存 ]", _
-                                                gNowAsmFileNameT)
+                                                wAsmFileName)
                         Case "C言語(Smallﾓﾃﾞﾙ)"
-                            gNowAsmFileNameT = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
+                            wAsmFileName = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
                                                     My.Application.Info.ProductName.ToString & _
                                                 " [ 変換結果の保存 ]", _
-                                                gNowAsmFileNameT)
+                                                wAsmFileName)
                         Case "C言語(Largeﾓﾃﾞﾙ)"
-                            gNowAsmFileNameT = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
+                            wAsmFileName = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
                                                     My.Application.Info.ProductName.ToString & _
                                                 " [ 変換結果の保存 ]", _
-                                                gNowAsmFileNameT)
+                                                wAsmFileName)
                         Case Else
-                            gNowAsmFileNameT = GetSaveFileName("命令語ﾌｧｲﾙ(*.il)|*.il|すべてのﾌｧｲﾙ(*.*)|*.*", _
+                            wAsmFileName = GetSaveFileName("命令語ﾌｧｲﾙ(*.il)|*.il|すべてのﾌｧｲﾙ(*.*)|*.*", _
                                         My.Application.Info.ProductName.ToString & _
                                 " [ 変換結果の保存 ]", _
-                                gNowAsmFileNameT)
+                                wAsmFileName)
                     End Select
                     ' With an empty name nothing is written, and the result name stays empty.
-                    If gNowAsmFileNameT <> "" Then
+                    If wAsmFileName <> "" Then
                         'ファイル作成
-                        FileOpen(1, gNowAsmFileNameT, OpenMode.Output)
+                        FileOpen(1, wAsmFileName, OpenMode.Output)
                         'ファイルに書き込み
                         For wLadY = 0 To mLastAsmPrg - 1
                             ' Each entry goes out with its own CRLF through file number 1, which
@@ -585,7 +585,7 @@ Partial Public Class frmLadder
                         MsgBox("変換しました。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, _
                                My.Application.Info.ProductName.ToString)
                         'デフォルトファイル名に保存
-                        gNowAsmFileName = gNowAsmFileNameT
+                        gNowAsmFileName = wAsmFileName
                     End If
                 Else
                     mViewLadPrg = wCndLad

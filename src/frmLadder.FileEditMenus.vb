@@ -548,10 +548,10 @@ L999:
             Call DspEdtBuf()
         End If
     End Sub
-    Private Sub MnuSynOrA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynOrA.Click
+    Private Sub MnuSymOrA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSymOrA.Click
         Call SubSymOr("A")
     End Sub
-    Private Sub MnuSynOrB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynOrB.Click
+    Private Sub MnuSymOrB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSymOrB.Click
         Call SubSymOr("B")
     End Sub
     ''' <summary>
@@ -588,7 +588,7 @@ L999:
     '-------------------------------------------------------------
     '   [系統]Menu
     '-------------------------------------------------------------
-    Private Sub MnuSysIONo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSymIONo.Click
+    Private Sub MnuSymIONo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSymIONo.Click
         If mEditMode = 1 Or mEditMode = 2 Then
             Call SubIONo_Click()
         End If

@@ -1,8 +1,6 @@
 Partial Public Class frmLadder
     Inherits System.Windows.Forms.Form
 
-    Private d As String
-
     Private Sub MnuSimWD_Click(sender As System.Object, e As System.EventArgs) Handles mnuSimWD.Click
 
         If mEditMode = 0 Then

@@ -448,13 +448,13 @@ Partial Public Class frmLadder
         If frmPrgCmnt.Visible Then
             frmPrgCmnt.Close()
         End If
-        subFileOpen("", True)
+        SubFileOpen("", True)
     End Sub
     ''' <summary>
     ''' The file layout is: #TYPE, #SIZE=rows, 7 cell lines per row, #END, #SIZE=comments, comment
     ''' lines, #END, #SUM=, then the program comment up to EOF.
     ''' </summary>
-    Private Sub subFileOpen(ByVal FILE_NAME As String, ByVal MENU As Boolean)
+    Private Sub SubFileOpen(ByVal FILE_NAME As String, ByVal MENU As Boolean)
         Dim len As Integer, x As Integer, y As Integer
         Dim buf As String
         Dim csum As Long = 0
@@ -647,7 +647,7 @@ L1:
 
 
         ' CalcSum returns the line it adds to csum, so each Print both writes and sums. The line
-        ' order must stay the same as subFileOpen reads it.
+        ' order must stay the same as SubFileOpen reads it.
         Print(1, CalcSum("#TYPE=LAD1", csum) + vbCrLf)
 
         ' Trim removes the leading space Str puts before a non-negative number.

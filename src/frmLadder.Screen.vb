@@ -153,7 +153,7 @@ Partial Public Class frmLadder
         lblCmnt(0).Top = 90
 
         For i = 0 To 48
-            lblCmnt(i).Name = "lblIONo" & i.ToString
+            lblCmnt(i).Name = "lblCmnt" & i.ToString
             lblCmnt(i).Text = "ｺﾚﾊｺﾒﾝﾄ"
             lblCmnt(i).Size = New System.Drawing.Size(88, 16)
             lblCmnt(i).TextAlign = ContentAlignment.MiddleCenter
@@ -203,37 +203,37 @@ Partial Public Class frmLadder
             lblKeikachi(i).BorderStyle = BorderStyle.None
         Next i
 
-        Dim XX1 As Integer
+        Dim colPitch As Integer
         ' Column pitch runs from the left edge of imgLeft to the right edge of imgSymR: 126 - 62 +
         ' 40 = 104 pixels.
-        XX1 = VB.Int(imgSymR(0).Left - imgLeft(0).Left + imgSymR(0).Width)
-        Dim YY1 As Integer
+        colPitch = VB.Int(imgSymR(0).Left - imgLeft(0).Left + imgSymR(0).Width)
+        Dim rowPitch As Integer
         ' Row pitch runs from the top of imgLeft to the bottom of imgLowerL: 90 - 42 + 16 = 64
         ' pixels.
-        YY1 = VB.Int(imgLowerL(0).Top - imgLeft(0).Top + imgLowerL(0).Height)
+        rowPitch = VB.Int(imgLowerL(0).Top - imgLeft(0).Top + imgLowerL(0).Height)
 
         'イメージ座標を配置する
         For i = 0 To 48
             ' Index i is column i Mod 7 and row i \ 7, offset from element 0. For example, i = 10
             ' puts imgSym at (94 + 3 * 104, 42 + 64) = (406, 106). Element 0 must be placed before
             ' this loop, and moving any element 0 above also changes the pitch.
-            imgSym(i).Location = New System.Drawing.Point(imgSym(0).Left + (i Mod 7) * XX1, imgSym(0).Top + (i \ 7) * YY1)
-            imgSymL(i).Location = New System.Drawing.Point(imgSymL(0).Left + (i Mod 7) * XX1, imgSymL(0).Top + (i \ 7) * YY1)
-            imgSymR(i).Location = New System.Drawing.Point(imgSymR(0).Left + (i Mod 7) * XX1, imgSymR(0).Top + (i \ 7) * YY1)
-            imgLeft(i).Location = New System.Drawing.Point(imgLeft(0).Left + (i Mod 7) * XX1, imgLeft(0).Top + (i \ 7) * YY1)
-            imgLower(i).Location = New System.Drawing.Point(imgLower(0).Left + (i Mod 7) * XX1, imgLower(0).Top + (i \ 7) * YY1)
-            imgLowerL(i).Location = New System.Drawing.Point(imgLowerL(0).Left + (i Mod 7) * XX1, imgLowerL(0).Top + (i \ 7) * YY1)
-            lblIONo(i).Location = New System.Drawing.Point(lblIONo(0).Left + (i Mod 7) * XX1, lblIONo(0).Top + (i \ 7) * YY1)
-            lblCmnt(i).Location = New System.Drawing.Point(lblCmnt(0).Left + (i Mod 7) * XX1, lblCmnt(0).Top + (i \ 7) * YY1)
+            imgSym(i).Location = New System.Drawing.Point(imgSym(0).Left + (i Mod 7) * colPitch, imgSym(0).Top + (i \ 7) * rowPitch)
+            imgSymL(i).Location = New System.Drawing.Point(imgSymL(0).Left + (i Mod 7) * colPitch, imgSymL(0).Top + (i \ 7) * rowPitch)
+            imgSymR(i).Location = New System.Drawing.Point(imgSymR(0).Left + (i Mod 7) * colPitch, imgSymR(0).Top + (i \ 7) * rowPitch)
+            imgLeft(i).Location = New System.Drawing.Point(imgLeft(0).Left + (i Mod 7) * colPitch, imgLeft(0).Top + (i \ 7) * rowPitch)
+            imgLower(i).Location = New System.Drawing.Point(imgLower(0).Left + (i Mod 7) * colPitch, imgLower(0).Top + (i \ 7) * rowPitch)
+            imgLowerL(i).Location = New System.Drawing.Point(imgLowerL(0).Left + (i Mod 7) * colPitch, imgLowerL(0).Top + (i \ 7) * rowPitch)
+            lblIONo(i).Location = New System.Drawing.Point(lblIONo(0).Left + (i Mod 7) * colPitch, lblIONo(0).Top + (i \ 7) * rowPitch)
+            lblCmnt(i).Location = New System.Drawing.Point(lblCmnt(0).Left + (i Mod 7) * colPitch, lblCmnt(0).Top + (i \ 7) * rowPitch)
         Next i
 
         '行アドレスラベル
         For i = 0 To 6
-            lblLineNo(i).Location = New System.Drawing.Point(lblLineNo(0).Left, lblLineNo(0).Top + i * YY1)
+            lblLineNo(i).Location = New System.Drawing.Point(lblLineNo(0).Left, lblLineNo(0).Top + i * rowPitch)
         Next i
 
         For i = 0 To 7
-            lblKeikachi(i).Location = New System.Drawing.Point(lblKeikachi(0).Left, lblKeikachi(0).Top + i * YY1)
+            lblKeikachi(i).Location = New System.Drawing.Point(lblKeikachi(0).Left, lblKeikachi(0).Top + i * rowPitch)
         Next i
 
         ResumeLayout(False)
@@ -244,7 +244,7 @@ Partial Public Class frmLadder
         ' Cancel is read and written back unchanged, so this handler never vetoes the close.
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        Dim a As String
+        Dim buf As String
 
         ' The comment window is closed before the save prompt appears.
         If frmPrgCmnt.Visible Then
@@ -258,10 +258,10 @@ Partial Public Class frmLadder
                 ' Both answers end the process with End, so the rest of this handler only runs
                 ' when nothing was changed.
                 Case MsgBoxResult.Yes '"ﾌﾟﾛｸﾞﾗﾑを上書き保存する"
-                    a = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString & " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ]", gNowLadFileName)
+                    buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString & " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ]", gNowLadFileName)
                     ' An empty result leaves gNowLadFileName as it was, and SubFileSaveAs runs
                     ' either way.
-                    If a <> "" Then gNowLadFileName = a
+                    If buf <> "" Then gNowLadFileName = buf
                     SubFileSaveAs()
                     End
 

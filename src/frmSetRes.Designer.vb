@@ -26,7 +26,7 @@ Partial Class frmSetRes
         Me.cmdSet = New System.Windows.Forms.Button()
         Me.txtAddr = New System.Windows.Forms.TextBox()
         Me.lblAddr = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.cmdRes = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -64,14 +64,14 @@ Partial Class frmSetRes
         Me.lblAddr.TabIndex = 12
         Me.lblAddr.Text = "I/O番号"
         '
-        'Button1
+        'cmdRes
         '
-        Me.Button1.Location = New System.Drawing.Point(88, 56)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(64, 24)
-        Me.Button1.TabIndex = 15
-        Me.Button1.Text = "リセット(&R)"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.cmdRes.Location = New System.Drawing.Point(88, 56)
+        Me.cmdRes.Name = "cmdRes"
+        Me.cmdRes.Size = New System.Drawing.Size(64, 24)
+        Me.cmdRes.TabIndex = 15
+        Me.cmdRes.Text = "リセット(&R)"
+        Me.cmdRes.UseVisualStyleBackColor = True
         '
         'cmdClose
         '
@@ -89,7 +89,7 @@ Partial Class frmSetRes
         Me.ClientSize = New System.Drawing.Size(238, 88)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdClose)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.cmdRes)
         Me.Controls.Add(Me.cmdSet)
         Me.Controls.Add(Me.txtAddr)
         Me.Controls.Add(Me.lblAddr)
@@ -106,6 +106,6 @@ Partial Class frmSetRes
     Friend WithEvents cmdSet As System.Windows.Forms.Button
     Friend WithEvents txtAddr As System.Windows.Forms.TextBox
     Friend WithEvents lblAddr As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cmdRes As System.Windows.Forms.Button
     Friend WithEvents cmdClose As System.Windows.Forms.Button
 End Class

@@ -20,7 +20,7 @@ Public Class frmSetRes
         gDataOfSetResInpBox = True
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub CmdRes_Click(sender As Object, e As EventArgs) Handles cmdRes.Click
         Dim buf As String
         buf = NrmIOAdr(txtAddr.Text)
         If buf = "" Or Mid(buf, 1, 1) <> "M" Or NrmIOAdr2(buf) = "" Then

@@ -164,49 +164,49 @@ Module stdSim
     ''' control on and the stack empty, so no logic state carries over from the previous scan.
     ''' </summary>
     Public Sub ExecPlc()
-        Dim mJmp1 As String, mJmp2 As String, mJmp3 As String, mIdx As Integer
+        Dim mCmd As String, mOp1 As String, mOp2 As String, mIdx As Integer
         ' Keeps S000 from this scan and the last. Timers advance only in scans where S000 changed.
         mS0Old = mS0New : mS0New = mS(0)
         mRG = False : mMC = True : ClearSTK()
         For mIPs% = 0 To gSimLastILPrg - 1
             ' A line starting with "*" is a comment and runs as NOP.
             If Mid$(gSimILPrg(mIPs), 1, 1) = "*" Then
-                mJmp1 = "NOP" : mJmp2 = "" : mJmp3 = "" : mIdx = 0
+                mCmd = "NOP" : mOp1 = "" : mOp2 = "" : mIdx = 0
             Else
-                mJmp1 = Read1stWord(gSimILPrg(mIPs))
-                mJmp2 = Read2ndWord(gSimILPrg(mIPs))
-                mJmp3 = Read3rdWord(gSimILPrg(mIPs))
+                mCmd = Read1stWord(gSimILPrg(mIPs))
+                mOp1 = Read2ndWord(gSimILPrg(mIPs))
+                mOp2 = Read3rdWord(gSimILPrg(mIPs))
                 ' Operands are hex after the letter, so "T01A" gives index 26.
-                mIdx = CInt("&H0" & Mid$(mJmp2, 2))
+                mIdx = CInt("&H0" & Mid$(mOp1, 2))
             End If
-            Select Case mJmp1
+            Select Case mCmd
                 Case "NOP" : 'NOP
-                Case "LD" : PushSTK() : mRG = ReadBit(mJmp2) 'LDp
-                Case "LDNOT" : PushSTK() : mRG = Not ReadBit(mJmp2) 'LDpNOT
-                Case "AND" : mRG = mRG And ReadBit(mJmp2) 'ANDp
-                Case "ANDNOT" : mRG = mRG And Not ReadBit(mJmp2) 'ANDpNOT
-                Case "OR" : mRG = mRG Or ReadBit(mJmp2) 'ORp
-                Case "ORNOT" : mRG = mRG Or Not ReadBit(mJmp2) 'ORpNOT
+                Case "LD" : PushSTK() : mRG = ReadBit(mOp1) 'LDp
+                Case "LDNOT" : PushSTK() : mRG = Not ReadBit(mOp1) 'LDpNOT
+                Case "AND" : mRG = mRG And ReadBit(mOp1) 'ANDp
+                Case "ANDNOT" : mRG = mRG And Not ReadBit(mOp1) 'ANDpNOT
+                Case "OR" : mRG = mRG Or ReadBit(mOp1) 'ORp
+                Case "ORNOT" : mRG = mRG Or Not ReadBit(mOp1) 'ORpNOT
                 Case "ANDSTACK" : mRG = mRG And PopStk() 'ANDSTACK
                 Case "ORSTACK" : mRG = mRG Or PopStk() 'ORSTACK
                 Case "OUT" : 'OUTp
-                    WriteBit(mJmp2, mRG And mMC)
-                    Select Case mJmp2
+                    WriteBit(mOp1, mRG And mMC)
+                    Select Case mOp1
                         ' Keeps one edge detector per operand index. It turns the M bit of that
                         ' index on for exactly one scan when S020 goes from OFF to ON.
-                        Case "S020" : mS20Old(Val("&H" & Mid$(mJmp3, 2))) = mS20New(Val("&H" & Mid$(mJmp3, 2)))
-                            mS20New(Val("&H" & Mid$(mJmp3, 2))) = mS(&H20)
-                            If Not mS20Old(Val("&H" & Mid$(mJmp3, 2))) And mS20New(Val("&H" & Mid$(mJmp3, 2))) Then
-                                mM(Val("&H" & Mid$(mJmp3, 2))) = True
+                        Case "S020" : mS20Old(Val("&H" & Mid$(mOp2, 2))) = mS20New(Val("&H" & Mid$(mOp2, 2)))
+                            mS20New(Val("&H" & Mid$(mOp2, 2))) = mS(&H20)
+                            If Not mS20Old(Val("&H" & Mid$(mOp2, 2))) And mS20New(Val("&H" & Mid$(mOp2, 2))) Then
+                                mM(Val("&H" & Mid$(mOp2, 2))) = True
                             Else
-                                mM(Val("&H" & Mid$(mJmp3, 2))) = False
+                                mM(Val("&H" & Mid$(mOp2, 2))) = False
                             End If
-                        Case "S030" : If mS(&H30) Then mGRA = ReadWord(mJmp3) 'LD
-                        Case "S031" : If mS(&H31) Then mGRA = Val2(mJmp3) 'LDI
-                        Case "S032" : If mS(&H32) Then mGRB = ReadWord(mJmp3) 'LDD
-                        Case "S033" : If mS(&H33) Then mGRB = Val2(mJmp3) 'LDDI
-                        Case "S034" : If mS(&H34) Then mW(Val("&H" & Mid$(mJmp3, 2))) = mGRA
-                        Case "S035" : If mS(&H35) Then mW(Val("&H" & Mid$(mJmp3, 2))) = mGRB
+                        Case "S030" : If mS(&H30) Then mGRA = ReadWord(mOp2) 'LD
+                        Case "S031" : If mS(&H31) Then mGRA = Val2(mOp2) 'LDI
+                        Case "S032" : If mS(&H32) Then mGRB = ReadWord(mOp2) 'LDD
+                        Case "S033" : If mS(&H33) Then mGRB = Val2(mOp2) 'LDDI
+                        Case "S034" : If mS(&H34) Then mW(Val("&H" & Mid$(mOp2, 2))) = mGRA
+                        Case "S035" : If mS(&H35) Then mW(Val("&H" & Mid$(mOp2, 2))) = mGRB
                         Case "S036" : If mS(&H36) Then 'ADD
                                 ' The sum is worked out in a Long and masked to 16 bits, so 65535
                                 ' + 1 wraps to 0.
@@ -254,7 +254,7 @@ Module stdSim
                         ' The count stops at 65535. The preset is a decimal value from the third
                         ' operand.
                         If mS0Old Xor mS0New Then If mTK(mIdx) <> 65535 Then mTK(mIdx) = mTK(mIdx) + 1
-                        If mTK(mIdx) >= Val(mJmp3) Then mT(mIdx) = True Else mT(mIdx) = False
+                        If mTK(mIdx) >= Val(mOp2) Then mT(mIdx) = True Else mT(mIdx) = False
                     Else
                         ' When the rung goes off, the timer resets at once. It is not retentive.
                         mTK(mIdx) = 0 : mT(mIdx) = False
@@ -263,14 +263,14 @@ Module stdSim
                     ' The count rises only on an OFF-to-ON change of the rung, using mCF from the
                     ' last time this counter ran. A CLRC that is held on keeps it at zero.
                     If mCL(mIdx) Then mCK(mIdx) = 0 Else If Not mCF(mIdx) And (mRG And mMC) Then If mCK(mIdx) <> 65535 Then mCK(mIdx) = mCK(mIdx) + 1
-                    If mCK(mIdx) >= Val(mJmp3) Then mC(mIdx) = True Else mC(mIdx) = False
+                    If mCK(mIdx) >= Val(mOp2) Then mC(mIdx) = True Else mC(mIdx) = False
                     mCF(mIdx) = mRG And mMC
                 Case "CLRC" : 'CLRC
                     ' The flag stays set until this instruction runs again. It takes effect at the
                     ' next OUTC for the same counter.
                     mCL(mIdx) = mRG And mMC
-                Case "SET" : If mRG And mMC Then WriteBit(mJmp2, True) 'SETp
-                Case "RES" : If mRG And mMC Then WriteBit(mJmp2, False) 'RESp
+                Case "SET" : If mRG And mMC Then WriteBit(mOp1, True) 'SETp
+                Case "RES" : If mRG And mMC Then WriteBit(mOp1, False) 'RESp
                 Case "MCS" : 'MCS
                     ' Nested MCS instructions AND together, but one MCR turns master control fully
                     ' back on.

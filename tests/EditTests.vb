@@ -20,10 +20,10 @@ Public Class EditTests
     <Fact>
     Public Sub OrContacts()
         InsertRung()
-        Click(F.mnuSynOrA, "M10")
+        Click(F.mnuSymOrA, "M10")
         Assert.Equal("LD M001, OR M010, OUT M010", WrittenIL())
         InsertRung()
-        Click(F.mnuSynOrB, "M10")
+        Click(F.mnuSymOrB, "M10")
         Assert.Equal("LD M001, ORNOT M010, OUT M010", WrittenIL())
     End Sub
 
@@ -40,7 +40,7 @@ Public Class EditTests
     <Fact>
     Public Sub ShiftDownExtendsSelection()
         InsertRung()
-        Click(F.mnuSynOrA, "M10")
+        Click(F.mnuSymOrA, "M10")
         WrittenIL()
         Press(Keys.Up)
         Press(Keys.Shift Or Keys.Down)

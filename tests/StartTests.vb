@@ -15,7 +15,7 @@ Public Class StartTests
         Dim product = "", version = ""
         Click(F.mnuHelpAbout,
               Sub(d As frmAbout)
-                  product = d.lblProguctName.Text
+                  product = d.lblProductName.Text
                   version = d.lblVersion.Text
                   d.cmdOK.PerformClick()
               End Sub)
