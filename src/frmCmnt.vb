@@ -166,7 +166,7 @@ Public Class frmCmnt
         Dim adr As String, cmnt As String, strinp As String
 
         ' Reads at most 2432 lines; anything after that is ignored without a message.
-        For i = 0 To 2431
+        For i = 0 To gMaxCmntList - 1
             If EOF(1) Then Exit For
 
             strinp = LineInput(1)
@@ -217,7 +217,7 @@ ErrorHandle:
     Private Sub MnuEditExport_Click(sender As Object, e As EventArgs) Handles mnuEditExport.Click
         On Error GoTo ErrorHandle
         '名前をつけて保存ダイアログボックスで、ファイル名を取得
-        Dim fout As String = GetSaveFileName("CSV形式(*.csv)|*.csv|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() & " [ I/Oｺﾒﾝﾄをﾌｧｲﾙへ書込(ｴｸｽﾎﾟｰﾄ) ]", "未定義")
+        Dim fout As String = GetSaveFileName("CSV形式(*.csv)|*.csv|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() & " [ I/Oｺﾒﾝﾄをﾌｧｲﾙへ書込(ｴｸｽﾎﾟｰﾄ) ]", gFileNameDefault)
         'キャンセルされた時は、空文字が返ります
         If fout = "" Then Exit Sub
         ' The file is created or emptied before the count check, so an empty list still leaves an

@@ -472,9 +472,9 @@ Partial Public Class frmLadder
         Dim wCndLad, wCndPrg As Integer
         Dim wLadY As Integer
         ' VB bounds are inclusive, so this gives 12277 instruction slots and 1024 row entries.
-        Dim wILPrg(12276) As String
+        Dim wILPrg(gMaxILPrg) As String
         Dim wLastILPrg As Integer
-        Dim wCnvLadPrgTable(1023) As Integer
+        Dim wCnvLadPrgTable(gFixLadPrgY) As Integer
         '変換し，チェック
         If CnvLadPrgToILPrg(mLadPrg, mLastLadPrg, _
                             wCndLad, wCndPrg, _
@@ -531,9 +531,9 @@ Partial Public Class frmLadder
         Static wAsmFileName As String
         Dim wCndLad, wCndPrg As Integer
         Dim wLadY As Integer
-        Dim wILPrg(12276) As String
+        Dim wILPrg(gMaxILPrg) As String
         Dim wLastILPrg As Integer
-        Dim wCnvLadPrgTable(1023) As Integer
+        Dim wCnvLadPrgTable(gFixLadPrgY) As Integer
         '名前のない状態へ
         gNowAsmFileName = ""
         '変換してファイル保存
@@ -645,7 +645,7 @@ Partial Public Class frmLadder
     ''' </summary>
     Private Sub MnuSimRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSimRun.Click
         Dim wCndLad, wCndPrg As Integer
-        Dim wCnvLadPrgTable(1023) As Integer
+        Dim wCnvLadPrgTable(gFixLadPrgY) As Integer
         'シミュレーションＩＬプログラムの取り出し
         gSimLastILPrg = 0
         '動作環境の再確認
@@ -686,7 +686,7 @@ Partial Public Class frmLadder
     Private Sub MnuSimEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSimEnd.Click
         Dim wPcsNo As Integer
         'シミュレータ画面の初期化
-        For wPcsNo = 0 To 31
+        For wPcsNo = 0 To gMaxMonList
             frmSimMon.lblData(wPcsNo).Text = ""
             frmSimMon.lblData(wPcsNo).BackColor = BackColor
             frmSimMon.lblKeik(wPcsNo).Text = ""

@@ -19,7 +19,7 @@ Partial Public Class frmLadder
     Private Sub MnuFileTxtOut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileTxtOut.Click
         Dim mFname As String
         Dim i3, ml As Integer
-        Dim mTxtLad(12276) As String
+        Dim mTxtLad(gMaxTextLadPrg) As String
 
         stdCnv.CnvLadPrgToTextLadPrg(mLadPrg, mLastLadPrg, mTxtLad, ml)
 L555:
@@ -293,7 +293,7 @@ L999:
         mSumCode = 0
         ' File number 1 is also used by ReadClpFile and the text export, so these routines must
         ' not run nested.
-        FileOpen(1, My.Application.Info.DirectoryPath.ToString & "\temp.clp", OpenMode.Output)
+        FileOpen(1, My.Application.Info.DirectoryPath.ToString & "\" & gFileNameClip, OpenMode.Output)
         ' The running sum covers every line up to and including "#End", in file order, and
         ' ReadClpFile adds the same lines in the same order, so any line added here must be added
         ' there too.
@@ -331,7 +331,7 @@ L999:
 
         ReadClpFile = False
         mSumCode = 0
-        FileOpen(1, My.Application.Info.DirectoryPath.ToString & "\temp.clp", OpenMode.Input)
+        FileOpen(1, My.Application.Info.DirectoryPath.ToString & "\" & gFileNameClip, OpenMode.Input)
         Igyou = LineInput(1)
         CalcSum(Igyou, mSumCode)
         If Igyou <> "#TYPE=CLP1" Then GoTo L999
@@ -340,7 +340,7 @@ L999:
         If Mid(Igyou, 1, 6) <> "#SIZE=" Then GoTo L999
         mLastLadClp = CInt(Val(Mid(Igyou, 7)))
         ' The row count from the file is capped at 1023 before any row is read into mLadClp.
-        If mLastLadClp > 1023 Then GoTo L999
+        If mLastLadClp > gMaxLadClpY Then GoTo L999
         For I2 = 0 To mLastLadClp - 1
             For I1 = 0 To 6
                 Igyou = LineInput(1)

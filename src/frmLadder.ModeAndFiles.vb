@@ -330,7 +330,7 @@ Partial Public Class frmLadder
 
         ' There are 32 monitor slots. An empty address only resets the background; W addresses
         ' show decimal data; all others show the bit as 0 or 1, with green for 1.
-        For i = 0 To 31
+        For i = 0 To gMaxMonList
             If frmSimMon.lblAddr(i).Text = "" Then
                 frmSimMon.lblData(i).BackColor = Color.White
             ElseIf Mid(frmSimMon.lblAddr(i).Text, 1, 1) = "W" Then
@@ -603,7 +603,7 @@ L1:
         End If
         ' A new program, named "未定義.lad" by SubFileNew, is first asked for a name; cancelling
         ' returns without saving.
-        If gNowLadFileName = "未定義.lad" Then
+        If gNowLadFileName = gFileNameDefault & ".lad" Then
 
             Dim buf As String
 

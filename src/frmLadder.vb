@@ -16,7 +16,7 @@ Partial Public Class frmLadder
     Dim lblKeikachi() As Label
 
     ' Ladder Prg
-    Dim mLadPrg(6, 1023) As uRealLadCell
+    Dim mLadPrg(6, gFixLadPrgY) As uRealLadCell
     ''' <summary>
     ''' The array above is 7 cells wide (0 to 6) by 1024 rows (0 to 1023), because VB array bounds
     ''' are inclusive.
@@ -30,14 +30,14 @@ Partial Public Class frmLadder
     ''' <summary>
     ''' Room for 32768 instruction list lines, 0 to 32767.
     ''' </summary>
-    Dim mAsmPrg(32767) As String
+    Dim mAsmPrg(gMaxAsmPrg) As String
     Dim mLastAsmPrg As Integer
 
     Dim mEditMode As Integer
 
 
     ' Ladder Edit Cell Buffer
-    Dim mLadClp(6, 1023) As uRealLadCell
+    Dim mLadClp(6, gMaxLadClpY) As uRealLadCell
     ''' <summary>
     ''' mLadClp has the same bounds as mLadPrg, so any row range of the program fits in it.
     ''' </summary>
@@ -86,7 +86,7 @@ Partial Public Class frmLadder
 
         ' Must equal the upper bound of the second dimension of mLadPrg and mLadClp (1023, giving
         ' 1024 rows), and must be set before SubFileNew passes it to InitLadPrg.
-        gMaxLadPrgY = 1024 - 1
+        gMaxLadPrgY = gFixLadPrgY
 
         ' Runs after gMaxLadPrgY is set and ahead of SubFileNew, whose last step, DspLadPrg, draws
         ' the new program.
@@ -116,7 +116,7 @@ Partial Public Class frmLadder
         gLastCmntList = 0
 
         ' Ladder file name
-        gNowLadFileName = "未定義.lad"
+        gNowLadFileName = gFileNameDefault & ".lad"
 
         ' Screen Line Setting
         mCsrLadPrg = 0

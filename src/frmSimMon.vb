@@ -19,8 +19,8 @@ Public Class frmSimMon
         '### アドレスラベル
         Dim lx As Integer
 
-        ReDim lblAddr(31)
-        For lx = 0 To 31
+        ReDim lblAddr(gMaxMonList)
+        For lx = 0 To gMaxMonList
             lblAddr(lx) = New Label()
             ' Only address labels take clicks, so every row is edited through its address label.
             AddHandler lblAddr(lx).Click, AddressOf lblAddr_Click
@@ -35,7 +35,7 @@ Public Class frmSimMon
         lblAddr(0).Top = 40
 
         '共通の設定(座標を除く)をする
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             ' The name holds just the row index, which lblAddr_Click reads back with Val. The
             ' other arrays use prefixed names.
             lblAddr(lx).Name = lx.ToString
@@ -47,8 +47,8 @@ Public Class frmSimMon
         Next
 
         '### イコールラベル
-        ReDim lblEqul(31)
-        For lx = 0 To 31
+        ReDim lblEqul(gMaxMonList)
+        For lx = 0 To gMaxMonList
             lblEqul(lx) = New Label()
         Next
 
@@ -60,7 +60,7 @@ Public Class frmSimMon
         lblEqul(0).Top = 40
 
         '共通の設定(座標を除く)をする
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             lblEqul(lx).Name = "lblEqul" & lx.ToString
             lblEqul(lx).Text = "="
             lblEqul(lx).Size = New System.Drawing.Size(11, 12)
@@ -69,8 +69,8 @@ Public Class frmSimMon
         Next
 
         '### データラベル
-        ReDim lblData(31)
-        For lx = 0 To 31
+        ReDim lblData(gMaxMonList)
+        For lx = 0 To gMaxMonList
             lblData(lx) = New Label()
         Next
 
@@ -82,7 +82,7 @@ Public Class frmSimMon
         lblData(0).Top = 40
 
         '共通の設定(座標を除く)をする
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             lblData(lx).Name = "lblData" & lx.ToString
             lblData(lx).Text = "1"
             lblData(lx).Size = New System.Drawing.Size(48, 12)
@@ -91,8 +91,8 @@ Public Class frmSimMon
         Next
 
         '### 経過値ラベル
-        ReDim lblKeik(31)
-        For lx = 0 To 31
+        ReDim lblKeik(gMaxMonList)
+        For lx = 0 To gMaxMonList
             lblKeik(lx) = New Label()
         Next
 
@@ -104,7 +104,7 @@ Public Class frmSimMon
         lblKeik(0).Top = 40
 
         '共通の設定(座標を除く)をする
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             lblKeik(lx).Name = "lblKeik" & lx.ToString
             lblKeik(lx).Text = "(12345)"
             lblKeik(lx).Size = New System.Drawing.Size(64, 12)
@@ -122,7 +122,7 @@ Public Class frmSimMon
         Dim ifh As Integer = Int(lblAddr(0).Height)
 
         '### アドレスラベルで２段目以降を作成
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             '座標設定
             lblAddr(lx).Location = New System.Drawing.Point(lblAddr(0).Left, lblAddr(0).Top + (lx * ifh + lx))
             lblEqul(lx).Location = New System.Drawing.Point(lblEqul(0).Left, lblEqul(0).Top + (lx * ifh + lx))
@@ -131,7 +131,7 @@ Public Class frmSimMon
         Next
 
         ' ラベルを見えるようにする
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             lblAddr(lx).Visible = True
             lblEqul(lx).Visible = True
             lblData(lx).Visible = True
@@ -165,7 +165,7 @@ Public Class frmSimMon
         Dim wAdrs As String
 
         ' 空いているI/Oアドレステーブル探す
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             ' An empty address text marks a free row, and only the lowest free row is filled per
             ' call.
             If lblAddr(lx).Text = "" Then
@@ -197,7 +197,7 @@ Public Class frmSimMon
         Dim okFlg As Boolean = False
 
         ' アドレス登録してあるか判定「さえ」すれば良い
-        For lx = 0 To 31
+        For lx = 0 To gMaxMonList
             If (lblAddr(lx).Text <> "") Then
                 okFlg = True
             End If
@@ -214,7 +214,7 @@ Public Class frmSimMon
                 MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation,
                 Me.ProductName) = vbOK) Then
             ' 初期化(View)
-            For lx = 0 To 31
+            For lx = 0 To gMaxMonList
                 ' lblEqul keeps its "=", and lblData returns to White, whereas lblAddr_Click
                 ' resets it to the form's colour.
                 lblAddr(lx).Text = ""

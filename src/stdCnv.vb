@@ -49,7 +49,7 @@ Module stdCnv
                 For I = 0 To STRLADSCR(0).Last - 1
                     ' The "*" prefix marks ladder drawing lines, which CnvILPrgToILPrg later
                     ' strips or drops.
-                    ILPRG(LASTILPRG) = "*" & STRLADSCR(I).QLine
+                    ILPRG(LASTILPRG) = gILPrgCmnt & STRLADSCR(I).QLine
                     LASTILPRG = LASTILPRG + 1
                 Next 
             Else
@@ -138,9 +138,9 @@ Module stdCnv
         For SRCILLINE = 0 To LASTILPRG - 1
             ' Any line starting with "*" is taken as ladder drawing and is kept, without the
             ' marker, only when OptLad is "-1".
-            If Mid(ILPRG(SRCILLINE), 1, Len("*")) = "*" Then
+            If Mid(ILPRG(SRCILLINE), 1, Len(gILPrgCmnt)) = gILPrgCmnt Then
                 If gCnvCdt.OptLad = "-1" Then
-                    ASMPRG(DSTASMLINE) = Mid(ILPRG(SRCILLINE), Len("*") + 1)
+                    ASMPRG(DSTASMLINE) = Mid(ILPRG(SRCILLINE), Len(gILPrgCmnt) + 1)
                     Inc(DSTASMLINE)
                 End If
             Else
@@ -172,7 +172,7 @@ Module stdCnv
             CnvRealLadScrToTxt(LADSCR, TXTLADSCR)
             CnvTxtLadScrToStr(TXTLADSCR, STRLADSCR, DST)
             For I = 0 To STRLADSCR(0).Last - 1
-                ILPRG(LASTILPRG) = "*" + STRLADSCR(I).QLine
+                ILPRG(LASTILPRG) = gILPrgCmnt + STRLADSCR(I).QLine
                 LASTILPRG = LASTILPRG + 1
             Next 
             ' DST carries the first line number of the next block into CnvTxtLadScrToStr.
@@ -231,11 +231,11 @@ Module stdCnv
         Dim I, LASTLINE, STACKS, MCSLINE, CODE As Integer
         Dim CONTACT, OUTPUT, ENDED As Boolean
         Dim OUTLINE As New Dictionary(Of String, Integer)
-        Dim OUTCLINE(127), CLRCLINE(127) As Integer
+        Dim OUTCLINE(gMaxC), CLRCLINE(gMaxC) As Integer
 
         LASTLINE = -1
         MCSLINE = -1
-        For I = 0 To 127
+        For I = 0 To gMaxC
             OUTCLINE(I) = -1
             CLRCLINE(I) = -1
         Next
@@ -366,7 +366,7 @@ Module stdCnv
         End If
         ' カウンタと［ＣＬＲ］の対
         ERRLINE = LASTILPRG
-        For I = 0 To 127
+        For I = 0 To gMaxC
             If (OUTCLINE(I) = -1) <> (CLRCLINE(I) = -1) Then
                 ERRLINE = Lower(ERRLINE, Higher(OUTCLINE(I), CLRCLINE(I)))
             End If

@@ -147,9 +147,9 @@ Module stdCnvC
             Dim PLCOP2 As String
             Dim PLCOP3 As String
             ' A line beginning with "*" becomes a C comment, with the "*" removed.
-            If Mid(ILPRG(I), 1, Len("*")) = "*" Then
+            If Mid(ILPRG(I), 1, Len(gILPrgCmnt)) = gILPrgCmnt Then
                 Inc(Line)
-                ASMPRG(Line) = "/*" & Mid(ILPRG(I), Len("*") + 1) & "*/"
+                ASMPRG(Line) = "/*" & Mid(ILPRG(I), Len(gILPrgCmnt) + 1) & "*/"
             ElseIf ILPRG(I) = "" Then
                 Inc(Line)
                 ASMPRG(Line) = ""

@@ -357,12 +357,12 @@ Module stdOthers
                     ' Every symbol string is 12 characters wide, the same width as the blank
                     ' padding and GetTxtIO, which keeps the print columns aligned. Unknown codes
                     ' print as question marks.
-                    Case "A" : PP(i, k).Sym = "----| |-----"
-                    Case "B" : PP(i, k).Sym = "----|/|-----"
-                    Case "C" : PP(i, k).Sym = "----( )     "
-                    Case "L" : PP(i, k).Sym = "------------"
-                    Case "S" : PP(i, k).Sym = "            "
-                    Case Else : PP(i, k).Sym = "????????????"
+                    Case "A" : PP(i, k).Sym = gTxtSymA
+                    Case "B" : PP(i, k).Sym = gTxtSymB
+                    Case "C" : PP(i, k).Sym = gTxtSymC
+                    Case "L" : PP(i, k).Sym = gTxtSymL
+                    Case "S" : PP(i, k).Sym = gTxtSymS
+                    Case Else : PP(i, k).Sym = gTxtSymQ
                 End Select
 
                 Select Case LADSCR(i, k).Up
@@ -398,7 +398,7 @@ Module stdOthers
         Dim i As Integer, k As Integer
         For k = 0 To 6
             For i = 0 To 6
-                PP(i, k).Sym = "            "
+                PP(i, k).Sym = gTxtSymS
                 PP(i, k).Up = " "
                 PP(i, k).Cross = " "
                 PP(i, k).Down = " "
@@ -417,7 +417,7 @@ Module stdOthers
         For k = 0 To 6
             For i = 0 To 6
                 If PP(i, k).Up <> " " Or PP(i, k).Cross <> " " Or PP(i, k).Down <> " " _
-                        Or PP(i, k).Sym <> "            " Then
+                        Or PP(i, k).Sym <> gTxtSymS Then
                     MAXROW = k
                 End If
             Next
@@ -630,7 +630,7 @@ Module stdOthers
     '　コメントメッセージ操作系
     '　　コメント操作系で１）コメント取得系を行う
     Public Function GetCmnt(ADDRESS As String) As String
-        GetCmnt = Space(12)
+        GetCmnt = Space(gLenCmnt)
         Dim i As Integer
         ' The first entry whose trimmed address matches wins. With no match, 12 spaces keep the
         ' print column width.
@@ -643,7 +643,7 @@ Module stdOthers
 
     Public Function GetTxtIO(ADDRESS As String) As String
         ' Pads or cuts the address to exactly 12 characters for one print column.
-        GetTxtIO = Mid(ADDRESS & Space(12), 1, 12)
+        GetTxtIO = Mid(ADDRESS & Space(gLenTxtIO), 1, gLenTxtIO)
     End Function
 
     Public Sub ErrMsg(ERRCODE As Integer)

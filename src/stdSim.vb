@@ -21,7 +21,7 @@ Module stdSim
     Dim mCL(gMaxC) As Boolean, mCF(gMaxC) As Boolean
     Public Const gMaxW% = 2047
     Dim mW(gMaxW) As UShort
-    Public gSimILPrg(12276) As String, gSimLastILPrg%
+    Public gSimILPrg(gMaxILPrg) As String, gSimLastILPrg%
     Dim mRG As Boolean
     Dim mSTK As uStack
     Dim mMC As Boolean
@@ -143,9 +143,8 @@ Module stdSim
     Public Sub InitPlc()
         For I% = 0 To gMaxM : mM(I) = False : Next I 'M0000-2047 All OFF
         For I% = 0 To gMaxS : mS(I) = False : Next I 'S000-127 All OFF
-        ' Indices 30 and 31 are S01E and S01F in hex addressing. END clears S01E, so S01E reads ON
-        ' only during the first scan after init.
-        mS(30) = True : mS(31) = True 'S030=ON S031=ON
+        ' END clears S01E, so S01E reads ON only during the first scan after init.
+        mS(&H1E) = True : mS(&H1F) = True 'S01E=ON S01F=ON
         For I% = 0 To gMaxT : mT(I) = False : Next I 'T000-127 All OFF
         For I% = 0 To gMaxC : mC(I) = False : Next I 'C000-127 All OFF
         For I% = 0 To gMaxT : mTK(I) = 0 : Next I 'T000-127 =0
@@ -170,7 +169,7 @@ Module stdSim
         mRG = False : mMC = True : ClearSTK()
         For mIPs% = 0 To gSimLastILPrg - 1
             ' A line starting with "*" is a comment and runs as NOP.
-            If Mid$(gSimILPrg(mIPs), 1, 1) = "*" Then
+            If Mid$(gSimILPrg(mIPs), 1, 1) = gILPrgCmnt Then
                 mCmd = "NOP" : mOp1 = "" : mOp2 = "" : mIdx = 0
             Else
                 mCmd = Read1stWord(gSimILPrg(mIPs))
@@ -221,10 +220,10 @@ Module stdSim
                         Case "S03A" : If mS(&H3A) Then mGRA = Not mGRA 'INV
                         Case "S03B" : If mS(&H3B) Then 'CMP
                                 ' The registers are UShort, so this comparison is unsigned.
-                                mS(45) = False : mS(46) = False : mS(47) = False 'S045=OFF S046=OFF S047=OFF
-                                If mGRA < mGRB Then mS(45) = True
-                                If mGRA > mGRB Then mS(46) = True
-                                If mGRA = mGRB Then mS(47) = True
+                                mS(&H2D) = False : mS(&H2E) = False : mS(&H2F) = False 'S02D=OFF S02E=OFF S02F=OFF
+                                If mGRA < mGRB Then mS(&H2D) = True
+                                If mGRA > mGRB Then mS(&H2E) = True
+                                If mGRA = mGRB Then mS(&H2F) = True
                             End If
                         Case "S03C" : If mS(&H3C) Then 'XCG
                                 mTmp = mGRA : mGRA = mGRB : mGRB = mTmp
@@ -240,12 +239,12 @@ Module stdSim
                             End If
                         Case "S03F" : If mS(&H3F) Then 'DIV
                                 ' Division by zero leaves GRA unchanged and signals only through
-                                ' index 47, which is the same flag CMP uses for "equal".
+                                ' S02F, which is the same flag CMP uses for "equal".
                                 If mGRB = 0 Then
-                                    mS(47) = True
+                                    mS(&H2F) = True
                                 Else
                                     ' "\" truncates like the converted C, so 7 / 2 gives 3.
-                                    mS(47) = False : mGRA = mGRA \ mGRB
+                                    mS(&H2F) = False : mGRA = mGRA \ mGRB
                                 End If
                             End If
                     End Select
