@@ -2,10 +2,10 @@ Public Class frmAbout
 
     Private Sub FrmAbout_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Me.Text = My.Application.Info.ProductName.ToString & "[ﾊﾞｰｼﾞｮﾝ情報]"
-        lblProductName.Text = My.Application.Info.Title.ToString & " " & My.Application.Info.ProductName.ToString & " " & My.Application.Info.Description.ToString
+        Me.Text = My.Application.Info.ProductName & "[ﾊﾞｰｼﾞｮﾝ情報]"
+        lblProductName.Text = My.Application.Info.Title & " " & My.Application.Info.ProductName & " " & My.Application.Info.Description
         lblVersion.Text = "  Version " & My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString
-        lblCopyright.Text = My.Application.Info.Copyright.ToString
+        lblCopyright.Text = My.Application.Info.Copyright
         lblMsg.Text = "このソフトウェアは「フリーソフト」です。"
         lblSupport.Text = "サポートURL  https://www.tormetec.example/ldcv/"
 

@@ -1,6 +1,6 @@
 Public Class frmCK
     Private Sub FrmCK_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = My.Application.Info.ProductName.ToString & " [ ｶｳﾝﾀ経過値変更 ]"
+        Me.Text = My.Application.Info.ProductName & " [ ｶｳﾝﾀ経過値変更 ]"
         lblExp.Text = " カウンタ経過値を変更します。" & vbCrLf & "(Ｃ０～Ｃ７Ｆ，０～６５５３５)"
         gAddrOfCKInpBox = ""
     End Sub

@@ -2,7 +2,7 @@ Imports System.ComponentModel
 
 Public Class frmCmnt
     Private Sub FrmCmnt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Text = My.Application.Info.ProductName.ToString() & " [ I/Oｺﾒﾝﾄ ]"
+        Text = My.Application.Info.ProductName & " [ I/Oｺﾒﾝﾄ ]"
         lstCmnt.ImeMode = ImeMode.Off
         Call CopyCmntAryToCmntCtrl()
     End Sub
@@ -151,12 +151,12 @@ Public Class frmCmnt
     Private Sub MnuEditImport_Click(sender As Object, e As EventArgs) Handles mnuEditImport.Click
         On Error GoTo ErrorHandle
         'ファイル名の取得
-        Dim finsp As String = GetOpenFileName("CSV形式(*.csv)|*.csv|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() & " [ I/Oｺﾒﾝﾄをﾌｧｲﾙから追加読込(ｲﾝﾎﾟｰﾄ) ]")
+        Dim finsp As String = GetOpenFileName("CSV形式(*.csv)|*.csv|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName & " [ I/Oｺﾒﾝﾄをﾌｧｲﾙから追加読込(ｲﾝﾎﾟｰﾄ) ]")
         ' A cancelled dialog returns Nothing, and VB treats Nothing = "" as True.
         If finsp = "" Then Exit Sub
         FileOpen(1, finsp, OpenMode.Input)
         If EOF(1) Then
-            Call MsgBox("コメントデータがありません。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString())
+            Call MsgBox("コメントデータがありません。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
             FileClose(1)
             Exit Sub
         Else
@@ -184,7 +184,7 @@ Public Class frmCmnt
                 ' An address that NrmIOAdr rejects stops the import, but lines already added stay
                 ' in the list.
                 If (NrmIOAdr(Trim(adr)) = "") Then
-                    MsgBox("規定外のＩ／Ｏ番号 " & Trim(adr) & " があるため、インポートを打ち切ります。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString())
+                    MsgBox("規定外のＩ／Ｏ番号 " & Trim(adr) & " があるため、インポートを打ち切ります。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
                     FileClose(1)
                     Exit Sub
                 End If
@@ -209,7 +209,7 @@ Public Class frmCmnt
         Exit Sub
 
 ErrorHandle:
-        Call MsgBox("ファイルがこわれているか、コメントファイルでないため、インポートを打ち切ります。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString())
+        Call MsgBox("ファイルがこわれているか、コメントファイルでないため、インポートを打ち切ります。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
         FileClose(1)
         Exit Sub
     End Sub
@@ -217,7 +217,7 @@ ErrorHandle:
     Private Sub MnuEditExport_Click(sender As Object, e As EventArgs) Handles mnuEditExport.Click
         On Error GoTo ErrorHandle
         '名前をつけて保存ダイアログボックスで、ファイル名を取得
-        Dim fout As String = GetSaveFileName("CSV形式(*.csv)|*.csv|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() & " [ I/Oｺﾒﾝﾄをﾌｧｲﾙへ書込(ｴｸｽﾎﾟｰﾄ) ]", gFileNameDefault)
+        Dim fout As String = GetSaveFileName("CSV形式(*.csv)|*.csv|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName & " [ I/Oｺﾒﾝﾄをﾌｧｲﾙへ書込(ｴｸｽﾎﾟｰﾄ) ]", gFileNameDefault)
         'キャンセルされた時は、空文字が返ります
         If fout = "" Then Exit Sub
         ' The file is created or emptied before the count check, so an empty list still leaves an
@@ -258,7 +258,7 @@ ErrorHandle:
         gLastCmntList = lstCmnt.Items.Count
     End Sub
 
-    Private Function GetOpenFileName(ByVal FILEFILTER As String, ByVal DLGTITLE As String)
+    Private Function GetOpenFileName(ByVal FILEFILTER As String, ByVal DLGTITLE As String) As String
         On Error Resume Next
         OpenFileDialog1.Title = DLGTITLE
         OpenFileDialog1.FileName = ""

@@ -6,7 +6,7 @@ Public Class frmCondition
 	'***************************************************************************
 	Private Sub FrmCondition_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		' タイトルバーに製品名を表示する
-		Me.Text = My.Application.Info.ProductName.ToString & " [ 変換条件 ]"
+		Me.Text = My.Application.Info.ProductName & " [ 変換条件 ]"
 
 		' 変換条件をコントロールにコピー
 		Call CopyCdtValToCdtCtrl()
@@ -104,7 +104,7 @@ ErrRtn:
 		Call CopyCdtCtrlToCdtVal()
 	End Sub
 
-	Private Function GetOpenFileName(ByVal FILEFILTER As String, ByVal DLGTITLE As String)
+	Private Function GetOpenFileName(ByVal FILEFILTER As String, ByVal DLGTITLE As String) As String
 		On Error Resume Next
 		' コモンダイアログ表示用タイトル変数に「ファイルを開く」設定
 		OpenFileDialog1.Title = DLGTITLE

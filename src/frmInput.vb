@@ -1,7 +1,7 @@
 Public Class frmInput
 
     Private Sub FrmInput_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = My.Application.Info.ProductName.ToString & " [ I/Oｺﾒﾝﾄ入力 ]"
+        Me.Text = My.Application.Info.ProductName & " [ I/Oｺﾒﾝﾄ入力 ]"
         ' An empty address means no comment was entered. Only a successful OK overwrites it, so
         ' Cancel, Escape or any other close reports nothing.
         gAddrOfCmntInpBox = ""

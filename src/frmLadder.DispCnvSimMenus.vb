@@ -35,7 +35,7 @@ Partial Public Class frmLadder
             wData = StrConv(InputBox("Ｉ/Ｏ番号を入力してください。" & vbCrLf & vbCrLf & _
                                      "書式" & vbCrLf & _
                                      " ・Ｍ０～Ｍ７ＦＦ", _
-                                     My.Application.Info.ProductName.ToString & " [ I/O番号 ]", wData), VbStrConv.Narrow)
+                                     My.Application.Info.ProductName & " [ I/O番号 ]", wData), VbStrConv.Narrow)
             '設定値の入力
             If wData = "" Then
                 ' An empty answer, including Cancel, leaves the cell unchanged and only redraws.
@@ -45,7 +45,7 @@ Partial Public Class frmLadder
             '設定値の正規化
             wData = NrmIOAdr(wData)
             If wData = "" Then
-                MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+                MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
                 DspEdtBuf()
                 Return
             End If
@@ -58,7 +58,7 @@ Partial Public Class frmLadder
             wData = StrConv(InputBox("Ｉ/Ｏ番号を入力してください。" & vbCrLf & vbCrLf & _
                                      "書式" & vbCrLf & _
                                      " ・Ｃ０～Ｃ７Ｆ", _
-                                     My.Application.Info.ProductName.ToString & " [ I/O番号 ]", wData), VbStrConv.Narrow)
+                                     My.Application.Info.ProductName & " [ I/O番号 ]", wData), VbStrConv.Narrow)
             '設定値の入力
             If wData = "" Then
                 DspEdtBuf()
@@ -67,7 +67,7 @@ Partial Public Class frmLadder
             '設定値の正規化
             wData = NrmIOAdr(wData)
             If wData = "" Then
-                MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+                MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
                 DspEdtBuf()
                 Return
             End If
@@ -89,7 +89,7 @@ Partial Public Class frmLadder
                                      " ・Ｓ３０|Ｓ３２|Ｓ３４|Ｓ３５+空白+Ｗ０～Ｗ７ＦＦ" & vbCrLf & _
                                      " ・Ｓ３１|Ｓ３３+空白+０～６５５３５" & vbCrLf & _
                                      " ・Ｓ３１|Ｓ３３+空白+＄０～＄ＦＦＦＦ", _
-                                     My.Application.Info.ProductName.ToString & " [ I/O番号 ]", wBuf), VbStrConv.Narrow)
+                                     My.Application.Info.ProductName & " [ I/O番号 ]", wBuf), VbStrConv.Narrow)
             '設定値の入力
             If wBuf = "" Then
                 DspEdtBuf()
@@ -98,7 +98,7 @@ Partial Public Class frmLadder
             'Ｉ/Ｏ番号に対する設定値の分離と正規化
             wAdr = NrmIOAdr(Read1stWord(wBuf))
             If wAdr = "" Then
-                MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+                MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
                 DspEdtBuf()
                 Return
             End If
@@ -113,7 +113,7 @@ Partial Public Class frmLadder
             ' unchanged.
             wData = NrmCnst(wData)
             If wData = "" Then
-                MsgBox("設定値(引数)に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+                MsgBox("設定値(引数)に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
                 DspEdtBuf()
                 Return
             End If
@@ -129,7 +129,7 @@ Partial Public Class frmLadder
                                  " ・Ｓ０～Ｓ７Ｆ" & vbCrLf & _
                                  " ・Ｔ０～Ｃ７Ｆ" & vbCrLf & _
                                  " ・Ｃ０～Ｃ７Ｆ", _
-                        My.Application.Info.ProductName.ToString & " [ I/O番号 ]", wBuf), VbStrConv.Narrow)
+                        My.Application.Info.ProductName & " [ I/O番号 ]", wBuf), VbStrConv.Narrow)
         ' For a contact only the first word is kept, and anything after it is dropped.
         wAdr = Read1stWord(wAdr)
         If wAdr = "" Then
@@ -139,7 +139,7 @@ Partial Public Class frmLadder
         'Ｉ/Ｏ番号に対する設定値の分離と正規化
         wAdr = NrmIOAdr(wAdr)
         If wAdr = "" Then
-            MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+            MsgBox("Ｉ/Ｏ番号に誤りがあります。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
             DspEdtBuf()
             Return
         End If
@@ -346,11 +346,11 @@ Partial Public Class frmLadder
             Return
         End If
         '指定行番号にアクセス
-        wLineNo = InputBox("行番号を入力してください。", My.Application.Info.ProductName.ToString)
+        wLineNo = InputBox("行番号を入力してください。", My.Application.Info.ProductName)
         ' Input longer than five characters is rejected before Val, which keeps the number well
         ' inside the range CInt accepts.
         If Len(wLineNo) > 5 Then
-            MsgBox("指定された行番号はありません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+            MsgBox("指定された行番号はありません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
             Return
         End If
         wPos = CLng(Val(wLineNo))
@@ -363,7 +363,7 @@ Partial Public Class frmLadder
             mSelLadPrg = -1
             DspLadPrg()
         Else
-            MsgBox("指定された行番号はありません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+            MsgBox("指定された行番号はありません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
         End If
     End Sub
     Private Sub MnuDispCursor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDispCursor.Click
@@ -382,7 +382,7 @@ Partial Public Class frmLadder
         Dim wLadY, wLadX As Integer
         '指定Iコイルにアクセス
         wWorkIO = NrmIOAdr(InputBox("Ｉ/Ｏ番号を入力してください。", _
-                            My.Application.Info.ProductName.ToString, wWorkIO))
+                            My.Application.Info.ProductName, wWorkIO))
         ' The search starts on the row after the cursor and runs to the end, then wraps from row 0
         ' up to the cursor row. Repeated searches therefore cycle through every match, and the
         ' cursor row itself is checked last.
@@ -408,7 +408,7 @@ Partial Public Class frmLadder
                 End If
             Next wLadX
         Next wLadY
-        MsgBox("指定されたＩ/Ｏは見つかりません。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+        MsgBox("指定されたＩ/Ｏは見つかりません。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
     End Sub
     Private Sub MnuDispCoil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDispCoil.Click
         ' Static keeps the last searched coil number as the default for the next prompt.
@@ -416,7 +416,7 @@ Partial Public Class frmLadder
         Dim wCoilY As Integer
         '指定Iコイルにアクセス
         wWorkCoil = NrmIOAdr(InputBox("コイル番号を入力してください。", _
-                        My.Application.Info.ProductName.ToString, wWorkCoil))
+                        My.Application.Info.ProductName, wWorkCoil))
         ' Only column 6 is searched, and the cell must be a coil, so a contact with the same
         ' number is passed over. The wrap-around order is the same as in the I/O search.
         For wCoilY = mCsrLadPrg + 1 To mLastLadPrg - 1
@@ -439,7 +439,7 @@ Partial Public Class frmLadder
                 Return
             End If
         Next wCoilY
-        MsgBox("指定されたコイルは見つかりません。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+        MsgBox("指定されたコイルは見つかりません。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
     End Sub
     ''' <summary>
     ''' The check marks change in any mode, but the redraw happens only in mode 0.
@@ -483,7 +483,7 @@ Partial Public Class frmLadder
             If ChkSynILPrg(wILPrg, wLastILPrg, wCndPrg, wCndLad) Then
                 MsgBox("エラーはありません。", _
                        MsgBoxStyle.Information + MsgBoxStyle.OkOnly, _
-                       My.Application.Info.ProductName.ToString)
+                       My.Application.Info.ProductName)
             Else
                 ' An empty program has no table rows to search, so the error is shown at row 0.
                 If mLastLadPrg = 0 Then
@@ -550,22 +550,22 @@ Partial Public Class frmLadder
                     Select Case gCnvCdt.MPU
                         Case "C言語"
                             wAsmFileName = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
-                                                    My.Application.Info.ProductName.ToString & _
+                                                    My.Application.Info.ProductName & _
                                                 " [ 変換結果の保存 ]", _
                                                 wAsmFileName)
                         Case "C言語(Smallﾓﾃﾞﾙ)"
                             wAsmFileName = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
-                                                    My.Application.Info.ProductName.ToString & _
+                                                    My.Application.Info.ProductName & _
                                                 " [ 変換結果の保存 ]", _
                                                 wAsmFileName)
                         Case "C言語(Largeﾓﾃﾞﾙ)"
                             wAsmFileName = GetSaveFileName("C言語ﾌｧｲﾙ(*.c)|*.c|すべてのﾌｧｲﾙ(*.*)|*.*", _
-                                                    My.Application.Info.ProductName.ToString & _
+                                                    My.Application.Info.ProductName & _
                                                 " [ 変換結果の保存 ]", _
                                                 wAsmFileName)
                         Case Else
                             wAsmFileName = GetSaveFileName("命令語ﾌｧｲﾙ(*.il)|*.il|すべてのﾌｧｲﾙ(*.*)|*.*", _
-                                        My.Application.Info.ProductName.ToString & _
+                                        My.Application.Info.ProductName & _
                                 " [ 変換結果の保存 ]", _
                                 wAsmFileName)
                     End Select
@@ -583,7 +583,7 @@ Partial Public Class frmLadder
                         FileClose(1)
                         'ファイル操作完了
                         MsgBox("変換しました。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, _
-                               My.Application.Info.ProductName.ToString)
+                               My.Application.Info.ProductName)
                         'デフォルトファイル名に保存
                         gNowAsmFileName = wAsmFileName
                     End If
@@ -651,7 +651,7 @@ Partial Public Class frmLadder
         '動作環境の再確認
         If MsgBox("シミュレーションを実行しますか？" & vbCrLf & vbCrLf & _
                   "(シミュレーションでは仮想PLCの「Largeモデル」として動作し、レジスタ(GRA,GRB)とワードメモリ(W)の記憶サイズは16ビットと扱います。)", _
-                  MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Application.Info.ProductName.ToString) = MsgBoxResult.Yes Then
+                  MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Application.Info.ProductName) = MsgBoxResult.Yes Then
             '変換とチェック
             If CnvLadPrgToILPrg(mLadPrg, mLastLadPrg, _
                                 wCndLad, wCndPrg, _
@@ -672,14 +672,14 @@ Partial Public Class frmLadder
                     MsgBox("ラダー図にエラーがあり、実行できません。" & vbCrLf & vbCrLf & _
                            "(詳細は、「ラダー図チェック」で確認してください。)", _
                            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, _
-                           My.Application.Info.ProductName.ToString)
+                           My.Application.Info.ProductName)
                 End If
             Else
                 '変換エラー画面表示
                 MsgBox("ラダー図にエラーがあり、実行できません。" & vbCrLf & vbCrLf & _
                        "(詳細は、「ラダー図チェック」で確認してください。)", _
                        MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, _
-                       My.Application.Info.ProductName.ToString)
+                       My.Application.Info.ProductName)
             End If
         End If
     End Sub

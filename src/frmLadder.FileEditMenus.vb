@@ -23,13 +23,13 @@ Partial Public Class frmLadder
 
         stdCnv.CnvLadPrgToTextLadPrg(mLadPrg, mLastLadPrg, mTxtLad, ml)
 L555:
-        mFname = GetSaveFileName2("ﾃｷｽﾄ表現ﾗﾀﾞｰ図(*.txt)|*.txt|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString &
+        mFname = GetSaveFileName2("ﾃｷｽﾄ表現ﾗﾀﾞｰ図(*.txt)|*.txt|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName &
             " [ ﾗﾀﾞｰ図をﾃｷｽﾄ出力 ]", "ﾗﾀﾞｰ図")
         ' An empty name means the dialog was cancelled, and nothing is written.
         If mFname = "" Then GoTo L999
         If File.Exists(mFname) Then
             MsgBox("同名のファイルが存在します。" & vbCrLf & vbCrLf & "(既存ファイルをリネーム(または削除)するか、別のファイル名を指定してください。)", _
-            MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             ' Existing files are never overwritten; the save dialog is shown again until a new
             ' name is given or it is cancelled.
             GoTo L555
@@ -41,7 +41,7 @@ L555:
             Print(1, mTxtLad(i3) & vbCrLf)
         Next
         FileClose(1)
-        MsgBox("出力しました。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+        MsgBox("出力しました。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
 L999:
     End Sub
     Private Sub MnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
@@ -55,7 +55,7 @@ L999:
     Private Sub MnuEditReadMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditReadMode.Click
         If mEditMode = 1 Or mEditMode = 2 Then
             If MsgBox("挿入・変更を中止して、読出モードに戻ります。" & vbCrLf & vbCrLf & "(ラダー図は変化しません。)", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-            My.Application.Info.ProductName.ToString) <> MsgBoxResult.Ok Then
+            My.Application.Info.ProductName) <> MsgBoxResult.Ok Then
                 Exit Sub
             End If
             ' Leaving an edit mode this way discards mEditBuf; mLadPrg is left as it was.
@@ -100,7 +100,7 @@ L999:
                 Call CngEditMode(1)
             Else
                 MsgBox("回路行数が規定の範囲に達したため、これ以上変更できません。", _
-                MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+                MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             End If
         End If
     End Sub
@@ -126,7 +126,7 @@ L999:
                 Next
                 If MsgBox("現在表示している回路を削除します。", _
                 MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-                My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then
+                My.Application.Info.ProductName) = MsgBoxResult.Ok Then
                     ' gCngLadPrgFlag is set on every path that alters mLadPrg.
                     gCngLadPrgFlag = True
                     ' Rows from the next circuit top move up by the circuit height; for example, a
@@ -139,14 +139,14 @@ L999:
                 Call DspLadPrg()
             Else
                 MsgBox("回路が指定されていません。", _
-                MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+                MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             End If
         End If
     End Sub
     Private Sub MnuEditClearAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditClearAll.Click
         If mEditMode = 0 Then
             If MsgBox("全回路をクリアします。", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-            My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then
+            My.Application.Info.ProductName) = MsgBoxResult.Ok Then
                 gCngLadPrgFlag = True
                 Call InitLadPrg(mLadPrg, gMaxLadPrgY, mLastLadPrg)
                 mCsrLadPrg = 0
@@ -167,25 +167,25 @@ L999:
         mLastCross = Higher(mCsrLadPrg, mSelLadPrg)
         If mSelLadPrg = -1 Then
             MsgBox("範囲が選択されていません。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             GoTo L999
         End If
         ' mLastLadPrg is the first row past the program, so a range touching it includes an empty
         ' row.
         If mTopCross = mLastLadPrg Or mLastCross = mLastLadPrg Then
             MsgBox("回路が存在しない行を選択しています。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             GoTo L999
         End If
         ' Only whole circuits can be cut or copied, from a circuit top row to a circuit last row.
         If Not (IsHereCircTop(mLadPrg, mTopCross)) Or Not (IsHereCircLast(mLadPrg, mLastCross)) Then
             MsgBox("回路の区切りで選択されていません。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             GoTo L999
         End If
         If MsgBox("選択範囲をカットします。", _
         MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-        My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then
+        My.Application.Info.ProductName) = MsgBoxResult.Ok Then
             gCngLadPrgFlag = True
             For I3 = mTopCross To mLastCross
                 For I2 = 0 To 6
@@ -213,17 +213,17 @@ L999:
         mLastCross = Higher(mCsrLadPrg, mSelLadPrg)
         If mSelLadPrg = -1 Then
             MsgBox("範囲が選択されていません。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             GoTo L999
         End If
         If mTopCross = mLastLadPrg Or mLastCross = mLastLadPrg Then
             MsgBox("回路が存在しない行を選択しています。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             GoTo L999
         End If
         If Not (IsHereCircTop(mLadPrg, mTopCross)) Or Not (IsHereCircLast(mLadPrg, mLastCross)) Then
             MsgBox("回路の区切りで選択されていません。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             GoTo L999
         End If
         For I3 = mTopCross To mLastCross
@@ -248,19 +248,19 @@ L999:
         '---------------------------------------------------------
         If mLastLadClp = 0 Then
             MsgBox("バッファが空です。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             Exit Sub
         End If
         If Not (IsHereCircTop(mLadPrg, mCsrLadPrg)) Then
             MsgBox("回路先頭を指定していません。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             Exit Sub
         End If
         ' Capacity check for the rows after pasting; for example, with gMaxLadPrgY = 100, 90 rows
         ' in use and an 11-row clip, 89 + 10 > 99, so the paste is refused.
         If mLastLadPrg - 1 + (mLastLadClp - 1) > gMaxLadPrgY - 1 Then
             MsgBox("回路行数が規定の範囲を超えています。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
             Exit Sub
         End If
         '---------------------------------------------------------
@@ -271,7 +271,7 @@ L999:
         Call DspLadPrg()
         If MsgBox("この回路の直前に、ペーストします。", _
             MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-            My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then
+            My.Application.Info.ProductName) = MsgBoxResult.Ok Then
             gCngLadPrgFlag = True
             ' Opens mLastLadClp empty rows at the cursor first, so the clip lands before the
             ' circuit that was there.
@@ -293,7 +293,7 @@ L999:
         mSumCode = 0
         ' File number 1 is also used by ReadClpFile and the text export, so these routines must
         ' not run nested.
-        FileOpen(1, My.Application.Info.DirectoryPath.ToString & "\" & gFileNameClip, OpenMode.Output)
+        FileOpen(1, My.Application.Info.DirectoryPath & "\" & gFileNameClip, OpenMode.Output)
         ' The running sum covers every line up to and including "#End", in file order, and
         ' ReadClpFile adds the same lines in the same order, so any line added here must be added
         ' there too.
@@ -318,7 +318,7 @@ L999:
 L999:
         FileClose(1)
         If Not WriteClpFile Then MsgBox("クリップファイルに書き込めません。", _
-            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+            MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
     End Function
 
     Private Function ReadClpFile() As Boolean
@@ -331,7 +331,7 @@ L999:
 
         ReadClpFile = False
         mSumCode = 0
-        FileOpen(1, My.Application.Info.DirectoryPath.ToString & "\" & gFileNameClip, OpenMode.Input)
+        FileOpen(1, My.Application.Info.DirectoryPath & "\" & gFileNameClip, OpenMode.Input)
         Igyou = LineInput(1)
         CalcSum(Igyou, mSumCode)
         If Igyou <> "#TYPE=CLP1" Then GoTo L999
@@ -393,7 +393,7 @@ L999:
                 ' - I0), plus the new height I2.
                 If mLastLadPrg - (I1 - I0) + I2 - 1 > gMaxLadPrgY Then
                     MsgBox("回路行数が規定の範囲に達したため、これ以上変更できません。", _
-                    MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+                    MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
                     Exit Sub
                 End If
                 If CnvLadScrToILScr(mEditBuf, mILIn) Then
@@ -401,7 +401,7 @@ L999:
                     I2 = FindCircHeight(mEditBuf)                '回路の高さ(行数)を求める
                     If MsgBox("現在表示の回路を書込後、読出モードに戻ります。", _
                     MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-                    My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then
+                    My.Application.Info.ProductName) = MsgBoxResult.Ok Then
                         gCngLadPrgFlag = True
                         ' Shifts the rows after the old circuit by the height difference; for
                         ' example, I0 = 10, I1 = 13 and a 5-row new circuit move row 13 onward
@@ -434,7 +434,7 @@ L999:
             Case 2
                 If mLastLadPrg + I2 - 1 > gMaxLadPrgY Then
                     MsgBox("回路行数が規定の範囲に達したため、これ以上挿入できません。", _
-                    MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName.ToString)
+                    MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Application.Info.ProductName)
                     Exit Sub
                 End If
 
@@ -446,7 +446,7 @@ L999:
 
                     If MsgBox("現在表示の回路を書込後、読出モードに戻ります。", _
                     MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, _
-                    My.Application.Info.ProductName.ToString) = MsgBoxResult.Ok Then
+                    My.Application.Info.ProductName) = MsgBoxResult.Ok Then
                         gCngLadPrgFlag = True
                         ' Insert mode opens I2 new rows at the circuit top, so the new circuit
                         ' goes before the circuit under the cursor.

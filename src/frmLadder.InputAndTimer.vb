@@ -20,11 +20,11 @@ Partial Public Class frmLadder
                 "挿入/変更モード時のセルカーソル：" & "(" & mEditBuf(0, 0).CsrX & "," & mEditBuf(0, 0).CsrY & ")" & vbCrLf &
                 "ラダー図の使用行数：" & mLastLadPrg & vbCrLf &
                 "クリップボードの使用行数：" & mLastLadClp & vbCrLf &
-                "変換言語プログラムの使用行数：" & mLastAsmPrg, MsgBoxStyle.Information, My.Application.Info.ProductName.ToString)
+                "変換言語プログラムの使用行数：" & mLastAsmPrg, MsgBoxStyle.Information, My.Application.Info.ProductName)
     End Sub
 
     Private Sub MnuTestVer_Click(sender As System.Object, e As System.EventArgs) Handles mnuTestVer.Click
-        MsgBox("詳細バージョン" & vbCrLf & " Version " & My.Application.Info.Version.ToString, MsgBoxStyle.Information, My.Application.Info.ProductName.ToString)
+        MsgBox("詳細バージョン" & vbCrLf & " Version " & My.Application.Info.Version.ToString, MsgBoxStyle.Information, My.Application.Info.ProductName)
     End Sub
 
     '2018.11.21 add start -----
@@ -175,13 +175,13 @@ Partial Public Class frmLadder
             ' Each cell picture box is named with its index y*7+x, so the name "16" means column
             ' 2, row 2; clicking the cell already under the cursor opens the symbol menu instead
             ' of moving the cursor.
-            If mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7 And
-                    mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7 Then
+            If mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7 And
+                    mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7 Then
                 mnuSym.ShowDropDown()
                 DspEdtBuf()
             Else
-                mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7
-                mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7
+                mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7
+                mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7
                 DspEdtBuf()
             End If
         End If
@@ -189,40 +189,40 @@ Partial Public Class frmLadder
 
     Private Sub imgSymL_Click(sender As Object, e As EventArgs)
         If (mEditMode = 2 Or mEditMode = 1) Then       'R.変更中=2 又は挿入中=1,その他は0
-            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7
-            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7
+            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7
+            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7
             DspEdtBuf()
         End If
     End Sub
 
     Private Sub imgLeft_Click(sender As Object, e As EventArgs)
         If mEditMode = 2 Or mEditMode = 1 Then       'R.変更中=2 又は挿入中=1,その他は0
-            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7
-            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7
+            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7
+            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7
             DspEdtBuf()
         End If
     End Sub
 
     Private Sub imgLowerL_Click(sender As Object, e As EventArgs)
         If mEditMode = 2 Or mEditMode = 1 Then       'R.変更中=2 又は挿入中=1,その他は0
-            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7
-            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7
+            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7
+            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7
             DspEdtBuf()
         End If
     End Sub
 
     Private Sub imgLower_Click(sender As Object, e As EventArgs)
         If mEditMode = 2 Or mEditMode = 1 Then       'R.変更中=2 又は挿入中=1,その他は0
-            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7
-            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7
+            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7
+            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7
             DspEdtBuf()
         End If
     End Sub
 
     Private Sub imgSymR_Click(sender As Object, e As EventArgs)
         If mEditMode = 2 Or mEditMode = 1 Then       'R.変更中=2 又は挿入中=1,その他は0
-            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name.ToString) Mod 7
-            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name.ToString) \ 7
+            mEditBuf(0, 0).CsrX = Val(CType(sender, PictureBox).Name) Mod 7
+            mEditBuf(0, 0).CsrY = Val(CType(sender, PictureBox).Name) \ 7
             DspEdtBuf()
         End If
     End Sub
@@ -233,17 +233,17 @@ Partial Public Class frmLadder
             If Control.ModifierKeys = Keys.Shift Then
                 ' Shift+click takes the clicked line number from the label text and stores it as
                 ' the selected line without moving the cursor line.
-                mSelLadPrg = Val(CType(sender, Label).Text.ToString)
+                mSelLadPrg = Val(CType(sender, Label).Text)
                 DspLadPrg()
             Else
                 ' Clicking the line that already has the cursor opens the Edit menu and clears the
                 ' selection.
-                If mCsrLadPrg = Val(CType(sender, Label).Text.ToString) Then
+                If mCsrLadPrg = Val(CType(sender, Label).Text) Then
                     mnuEdit.ShowDropDown()
                     mSelLadPrg = -1
                     DspLadPrg()
                 Else
-                    mCsrLadPrg = Val(CType(sender, Label).Text.ToString)
+                    mCsrLadPrg = Val(CType(sender, Label).Text)
                     mSelLadPrg = -1
                     DspLadPrg()
                 End If

@@ -223,7 +223,7 @@ Partial Public Class frmLadder
         End Select
 
         ' The title is the file name without its path, then the product name, then the mode text.
-        Text = RmvPathName(gNowLadFileName) + " - " + My.Application.Info.ProductName.ToString() _
+        Text = RmvPathName(gNowLadFileName) + " - " + My.Application.Info.ProductName _
                 + " [ ﾗﾀﾞｰ図 ]" + sMsg
 
     End Sub
@@ -271,15 +271,13 @@ Partial Public Class frmLadder
     Private Sub DspSim()
         Dim i As Integer, j As Integer
         Dim coilNum As String
-        Dim symb As String
 
         For i = 0 To 6
             For j = 0 To 6
                 ' imgSym is indexed row by row as 7*i+j, so row 2, column 3 is 17, and the range
                 ' is 0 to 48.
                 coilNum = PickOutIONumber(mSimScr(j, i).Addr)
-                symb = mSimScr(j, i).Sym
-                Select Case symb
+                Select Case mSimScr(j, i).Sym
                     Case "A"
                         If ReadBit(coilNum) = True Then
                             imgSym(7 * i + j).Image = frmIcn.ICN_AG.Image
@@ -325,7 +323,7 @@ Partial Public Class frmLadder
         ' The counter wraps from 999 to 0, so it never shows more than three digits.
         mSimScan = mSimScan Mod 1000
 
-        lblKeikachi(7).Text = "SCAN:" + CStr(Val(Str(mSimScan)))
+        lblKeikachi(7).Text = "SCAN:" + CStr(mSimScan)
         lblKeikachi(7).BackColor = Color.Cyan
 
         ' There are 32 monitor slots. An empty address only resets the background; W addresses
@@ -364,7 +362,7 @@ Partial Public Class frmLadder
     ''' <summary>
     ''' A cancelled dialog returns "", and callers treat "" as cancelled.
     ''' </summary>
-    Private Function GetOpenFileName(ByVal FILEFILTER As String, ByVal DLGTITLE As String)
+    Private Function GetOpenFileName(ByVal FILEFILTER As String, ByVal DLGTITLE As String) As String
 
         OpenFileDialog1.Title = DLGTITLE        ' ダイアログタイトル
         OpenFileDialog1.Filter = FILEFILTER
@@ -414,8 +412,8 @@ Partial Public Class frmLadder
 
         gCnvCdt.MPU = "C言語"
         gCnvCdt.OptLad = -1
-        gCnvCdt.CnvOpt = "" ' æœ€é©åŒ–æ–‡å­—åˆ—
-        gCnvCdt.Memo = "" ' å‚™è€ƒ
+        gCnvCdt.CnvOpt = "" ' 最適化文字列
+        gCnvCdt.Memo = "" ' 備考
     End Sub
 
     ' 新規ﾌｧｲﾙを開く
@@ -429,7 +427,7 @@ Partial Public Class frmLadder
         ' the changes.
         If gCngLadPrgFlag Then
             Select Case MsgBox("プログラムの内容が変更されています。" + vbCrLf + "変更を保存しますか？" _
-                               , vbYesNoCancel + vbQuestion + vbDefaultButton1, My.Application.Info.ProductName.ToString())
+                               , vbYesNoCancel + vbQuestion + vbDefaultButton1, My.Application.Info.ProductName)
                 Case MsgBoxResult.Cancel
                     Exit Sub
                 Case MsgBoxResult.Yes
@@ -464,7 +462,7 @@ Partial Public Class frmLadder
         If MENU Then
             If gCngLadPrgFlag Then
                 Select Case MsgBox("プログラムの内容が変更されています。" + vbCrLf + "変更を保存しますか？" _
-                                   , vbYesNo + vbQuestion + vbDefaultButton1, My.Application.Info.ProductName.ToString())
+                                   , vbYesNo + vbQuestion + vbDefaultButton1, My.Application.Info.ProductName)
                     Case MsgBoxResult.Yes
                         SubFileSave()
                         If gCngLadPrgFlag Then Exit Sub
@@ -472,7 +470,7 @@ Partial Public Class frmLadder
                 End Select
             End If
 
-            buf = GetOpenFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() + " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを開く ]")
+            buf = GetOpenFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName + " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを開く ]")
             If buf = "" Then
                 Exit Sub
             End If
@@ -504,7 +502,7 @@ Partial Public Class frmLadder
             ' Rows 0 to mLastLadPrg-1 must fit within gMaxLadPrgY.
             If mLastLadPrg - 1 > gMaxLadPrgY Then
                 MsgBox("回路行数が規定の範囲を超えているため読み込みできません。" _
-                       , vbExclamation, My.Application.Info.ProductName.ToString())
+                       , vbExclamation, My.Application.Info.ProductName)
                 GoTo L1
             End If
             ' The order is x 0 to 6 within each row, the same order SubFileSaveAs writes.
@@ -549,7 +547,7 @@ Partial Public Class frmLadder
                             OrElse MsgBox("サム値が異常です。読み込みを継続しますか？" + vbCrLf _
                                           + vbCrLf _
                                           + "(意図的に旧ラダー図開発ツール(LD Cv!)で作成したプログラムを読み込む場合は処理を継続してください)" _
-                                          , vbYesNo + vbCritical + vbQuestion, My.Application.Info.ProductName.ToString()) <> vbNo Then
+                                          , vbYesNo + vbCritical + vbQuestion, My.Application.Info.ProductName) <> vbNo Then
 
                             ' Each program comment line gets CRLF back, since LineInput strips it.
                             gPrgCmnt = ""
@@ -580,7 +578,7 @@ Partial Public Class frmLadder
         ' Any format mismatch after the header ends here.
 L0:
         MsgBox("ファイルが壊れているか、プログラムファイルではありません。" _
-               , vbExclamation, My.Application.Info.ProductName.ToString())
+               , vbExclamation, My.Application.Info.ProductName)
 
 L1:
         FileClose(1)
@@ -607,7 +605,7 @@ L1:
 
             Dim buf As String
 
-            buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() _
+            buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName _
                                   + " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ]", gNowLadFileName)
             If buf = "" Then
                 Exit Sub
@@ -626,7 +624,7 @@ L1:
         End If
         Dim buf As String
 
-        buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString() _
+        buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName _
                               + " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ]", gNowLadFileName)
 
         If buf = "" Then Exit Sub
@@ -686,7 +684,7 @@ L1:
 
         Exit Sub
 L0:
-        MsgBox("プログラム保存中に異常が発生しました。", vbExclamation, My.Application.Info.ProductName.ToString())
+        MsgBox("プログラム保存中に異常が発生しました。", vbExclamation, My.Application.Info.ProductName)
         FileClose(1)
     End Sub
 End Class

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
 Partial Public Class frmLadder
     Inherits System.Windows.Forms.Form
 
@@ -206,11 +205,11 @@ Partial Public Class frmLadder
         Dim colPitch As Integer
         ' Column pitch runs from the left edge of imgLeft to the right edge of imgSymR: 126 - 62 +
         ' 40 = 104 pixels.
-        colPitch = VB.Int(imgSymR(0).Left - imgLeft(0).Left + imgSymR(0).Width)
+        colPitch = imgSymR(0).Left - imgLeft(0).Left + imgSymR(0).Width
         Dim rowPitch As Integer
         ' Row pitch runs from the top of imgLeft to the bottom of imgLowerL: 90 - 42 + 16 = 64
         ' pixels.
-        rowPitch = VB.Int(imgLowerL(0).Top - imgLeft(0).Top + imgLowerL(0).Height)
+        rowPitch = imgLowerL(0).Top - imgLeft(0).Top + imgLowerL(0).Height
 
         'イメージ座標を配置する
         For i = 0 To 48
@@ -241,9 +240,6 @@ Partial Public Class frmLadder
     End Sub
 
     Private Sub frmLadder_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Cancel is read and written back unchanged, so this handler never vetoes the close.
-        Dim Cancel As Boolean = eventArgs.Cancel
-
         Dim buf As String
 
         ' The comment window is closed before the save prompt appears.
@@ -253,12 +249,12 @@ Partial Public Class frmLadder
 
         If gCngLadPrgFlag Then 'ﾌﾟﾛｸﾞﾗﾑが変更されている(保存実施)
             Select Case MsgBox("LD Cv2!を終了します。" & vbCrLf & "プログラムの変更を保存しますか？" & vbCrLf _
-                    & "(挿入/変更途中の回路は変更されません。)", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Application.Info.ProductName.ToString)
+                    & "(挿入/変更途中の回路は変更されません。)", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Application.Info.ProductName)
 
                 ' Both answers end the process with End, so the rest of this handler only runs
                 ' when nothing was changed.
                 Case MsgBoxResult.Yes '"ﾌﾟﾛｸﾞﾗﾑを上書き保存する"
-                    buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName.ToString & " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ]", gNowLadFileName)
+                    buf = GetSaveFileName("ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙ(*.lad)|*.lad|すべてのﾌｧｲﾙ(*.*)|*.*", My.Application.Info.ProductName & " [ ﾌﾟﾛｸﾞﾗﾑﾌｧｲﾙを保存 ]", gNowLadFileName)
                     ' An empty result leaves gNowLadFileName as it was, and SubFileSaveAs runs
                     ' either way.
                     If buf <> "" Then gNowLadFileName = buf
@@ -270,10 +266,9 @@ Partial Public Class frmLadder
 
             End Select
         Else  'ﾌﾟﾛｸﾞﾗﾑは変更されていない
-            MsgBox("LD Cv2!を終了します。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName.ToString)
+            MsgBox("LD Cv2!を終了します。", MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
         End If
 
-        eventArgs.Cancel = Cancel
     End Sub
 
     ''' <summary>

@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Public Class frmPrgCmnt
 
     Private Sub FrmPrgCmnt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = My.Application.Info.ProductName.ToString & " [ ﾌﾟﾛｸﾞﾗﾑｺﾒﾝﾄ ] 読出ﾓｰﾄﾞ"
+        Me.Text = My.Application.Info.ProductName & " [ ﾌﾟﾛｸﾞﾗﾑｺﾒﾝﾄ ] 読出ﾓｰﾄﾞ"
         Me.txtPrgCmnt.Text = gPrgCmnt
         ' The dialog always opens read-only; only the edit menu unlocks the text.
         Me.txtPrgCmnt.ReadOnly = True
@@ -10,7 +10,7 @@ Public Class frmPrgCmnt
     End Sub
 
     Private Sub MnuEditEdit_Click(sender As Object, e As EventArgs) Handles mnuEditEdit.Click
-        Me.Text = My.Application.Info.ProductName.ToString & " [ ﾌﾟﾛｸﾞﾗﾑｺﾒﾝﾄ ] 編集ﾓｰﾄﾞ"
+        Me.Text = My.Application.Info.ProductName & " [ ﾌﾟﾛｸﾞﾗﾑｺﾒﾝﾄ ] 編集ﾓｰﾄﾞ"
         Me.txtPrgCmnt.ReadOnly = False
     End Sub
 

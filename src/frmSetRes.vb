@@ -1,6 +1,6 @@
 Public Class frmSetRes
     Private Sub FrmSetRes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = My.Application.Info.ProductName.ToString & " [ Mｾｯﾄ・ﾘｾｯﾄ ]"
+        Me.Text = My.Application.Info.ProductName & " [ Mｾｯﾄ・ﾘｾｯﾄ ]"
         lblExp.Text = " データを変更します。" & vbCrLf & "(Ｍ０～Ｍ７ＦＦ)"
         gAddrOfSetResInpBox = ""
     End Sub

@@ -12,7 +12,7 @@ Public Class frmSimMon
         '初期化
 
         'タイトル
-        Me.Text = My.Application.Info.ProductName.ToString & " [ ﾓﾆﾀ ]"
+        Me.Text = My.Application.Info.ProductName & " [ ﾓﾆﾀ ]"
 
         '==== 32点分のラベルを作成する ========================================
 
@@ -115,11 +115,10 @@ Public Class frmSimMon
         '==== 32点分のラベルを作成する ========================================
 
         '### フォームの大きさ決定
-        '整数化
-        Dim ifw As Integer = Int(lblKeik(0).Left - lblAddr(0).Left + lblKeik(0).Width)
+        Dim ifw As Integer = lblKeik(0).Left - lblAddr(0).Left + lblKeik(0).Width
         ' Labels created in code do not auto-size, so this is the 12 set above. Rows are ifh + 1 =
         ' 13 px apart, so row 31 sits at Top 40 + 31 × 13 = 443.
-        Dim ifh As Integer = Int(lblAddr(0).Height)
+        Dim ifh As Integer = lblAddr(0).Height
 
         '### アドレスラベルで２段目以降を作成
         For lx = 0 To gMaxMonList
@@ -243,7 +242,7 @@ Public Class frmSimMon
         Dim wIdx As Integer
 
         ' クリックされたラベルのインデックスを取得する (名前に設定してあるから) [均等分割されているから出来る]
-        wIdx = Val(CType(sender, Label).Name.ToString)
+        wIdx = Val(CType(sender, Label).Name)
 
         ' 現在の登録Iアドレス
         Addrs = lblAddr(wIdx).Text

@@ -4,7 +4,7 @@ Public Class frmTK
         '初期化
 
         ' タイトル
-        Me.Text = My.Application.Info.ProductName.ToString & " [ ﾀｲﾏ経過値変更 ]"
+        Me.Text = My.Application.Info.ProductName & " [ ﾀｲﾏ経過値変更 ]"
 
         ' ちょっとした説明
         lblExp.Text = " タイマ経過値を変更します。" + Chr(13) + Chr(10) + "(Ｔ０～Ｔ７Ｆ，０～６５５３５)"

@@ -1,6 +1,6 @@
 Public Class frmWD
     Private Sub FrmWD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Text = My.Application.Info.ProductName.ToString & " [ Wﾃﾞｰﾀ変更 ]"
+        Me.Text = My.Application.Info.ProductName & " [ Wﾃﾞｰﾀ変更 ]"
         lblExp.Text = " ワードデータを変更します。" & vbCrLf &
                         "(W0～W7FF/0～65535 or $0～$FFFF)"
         ' An empty address tells the caller nothing was written; it is set only after both checks

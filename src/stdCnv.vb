@@ -101,7 +101,7 @@ Module stdCnv
     '    書き込み  : ASMPRG()        STRING  : アセンブラプログラム配列
     '                LASTASMPRG      INT     : アセンブラプログラムの次の行
     '----------------------------------------------------------------------
-    Public Function CnvILPrgToAsmPrg(ByVal ILPRG() As String, ByRef LASTILPRG As Integer, ByVal ASMPRG() As String, ByRef LASTASMPRG As Integer)
+    Public Function CnvILPrgToAsmPrg(ByVal ILPRG() As String, ByRef LASTILPRG As Integer, ByVal ASMPRG() As String, ByRef LASTASMPRG As Integer) As Boolean
         Dim WINCAPTION As String
 
         ' The caption is restored after the Select, which every branch reaches.
@@ -131,7 +131,7 @@ Module stdCnv
         If gCnvCdt.CnvOpt = "-NH" Then
             ASMPRG(DSTASMLINE) = ""
         Else
-            ASMPRG(DSTASMLINE) = "(" & My.Application.Info.ProductName.ToString & " " & Version() & " - " & gCnvCdt.MPU & ")"
+            ASMPRG(DSTASMLINE) = "(" & My.Application.Info.ProductName & " " & Version() & " - " & gCnvCdt.MPU & ")"
         End If
         Inc(DSTASMLINE)
         '   ヘッダー出力

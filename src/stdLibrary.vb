@@ -1,9 +1,6 @@
 Module stdLibrary
     Function Version() As String
-        Dim sWK As String
-
-        sWK = "Version " + My.Application.Info.Version.ToString
-        Return sWK
+        Return "Version " + My.Application.Info.Version.ToString
     End Function
 
     Function Read1stWord(SRG As String) As String
@@ -26,28 +23,21 @@ Module stdLibrary
     End Function
 
     Function Read2ndWord(SRG As String) As String
-        Dim sWK As String
         Dim sWRK As String
         sWRK = Trim(SRG)
 
         ' Skips the first word plus one space; extra spaces are harmless because Read1stWord trims
         ' its input.
-        sWK = Read1stWord(Mid(sWRK, Len(Read1stWord(sWRK)) + 2))
-
-        Return sWK
+        Return Read1stWord(Mid(sWRK, Len(Read1stWord(sWRK)) + 2))
     End Function
 
     Function Read3rdWord(SRG As String) As String
-        Dim sWK As String
         Dim sWRK1 As String
         Dim sWRK2 As String
 
         sWRK1 = Trim(SRG)
         sWRK2 = Mid(sWRK1, Len(Read1stWord(sWRK1)) + 2)
-        sWK = Read1stWord(Mid(sWRK2, Len(Read1stWord(sWRK2)) + 2))
-
-
-        Return sWK
+        Return Read1stWord(Mid(sWRK2, Len(Read1stWord(sWRK2)) + 2))
     End Function
 
     Function XTrim(SRG As String) As String
@@ -99,17 +89,15 @@ Module stdLibrary
     End Function
 
     Function CalcSum(SRG As String, ByRef SUM As Long) As String
-        Dim sWK As String
         Dim iWK As Integer
 
-        sWK = SRG
         For iWK = 1 To Len(SRG)
             ' SUM carries over between calls, so the caller sets its start value; Mod keeps it in
             ' 0 to 65535. For example, "AB" from 0 gives 65 + 66 = 131.
             SUM = (SUM + Asc(Mid(SRG, iWK, 1))) Mod 65536
         Next iWK
         ' Returns the input unchanged, so the call can wrap the text it sums.
-        Return sWK
+        Return SRG
     End Function
 
     Function RmvNasi(ByVal SRG As String) As String
@@ -154,26 +142,22 @@ Module stdLibrary
     End Function
 
     Function PickOutIONumber(ByVal SRG As String) As String
-        Dim sWK As String
         Dim sWRK As String
 
-        sWK = SRG
-        If Mid(sWK, 1, 1) = "[" Then
-            sWRK = Read2ndWord(sWK)
+        If Mid(SRG, 1, 1) = "[" Then
+            sWRK = Read2ndWord(SRG)
         Else
-            sWRK = Read1stWord(sWK)
+            sWRK = Read1stWord(SRG)
         End If
         Return sWRK
     End Function
 
     Function PickOutSPrm(ByVal SRG As String) As String
-        Dim sWK As String
         Dim sWRK As String
 
-        sWK = SRG
         ' Only an uppercase S in the first position counts.
-        If Mid(sWK, 1, 1) = "S" Then
-            sWRK = Read2ndWord(sWK)
+        If Mid(SRG, 1, 1) = "S" Then
+            sWRK = Read2ndWord(SRG)
         Else
             sWRK = ""
         End If
@@ -183,10 +167,7 @@ Module stdLibrary
 
     'LNG文字を取り出し返す
     Function CnvHankaku(ByVal SRG As String, LNG As Integer) As String
-        Dim sWK As String
-
-        sWK = Mid(SRG, 1, LNG)
-        Return sWK
+        Return Mid(SRG, 1, LNG)
     End Function
 
     'HEX3文字チェック

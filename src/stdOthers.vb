@@ -305,7 +305,7 @@ Module stdOthers
 
     '　ラダー図(スクラッチ)データ操作系
 
-    Function FindCircHeight(LADSCR(,) As uRealLadCell)
+    Function FindCircHeight(LADSCR(,) As uRealLadCell) As Integer
 
         Dim i As Integer, k As Integer, PAR As Boolean
         FindCircHeight = 1
@@ -691,7 +691,7 @@ Module stdOthers
             ' Codes not listed show the fatal-error message.
             Case Else : ERRMSG = "・致命的なエラーが発生しました。"
         End Select
-        MsgBox("エラー " & Str(ERRCODE) & vbCrLf & vbCrLf & ERRMSG, MsgBoxStyle.Information + vbOKOnly, My.Application.Info.ProductName.ToString)
+        MsgBox("エラー " & Str(ERRCODE) & vbCrLf & vbCrLf & ERRMSG, MsgBoxStyle.Information + vbOKOnly, My.Application.Info.ProductName)
     End Sub
 
 End Module

@@ -31,7 +31,7 @@ Module stdSim
     Dim mS0Old As Boolean, mS0New As Boolean
     Dim mCnt10%, mCnt100%, mCnt1000%, mCnt10000%
 
-    Private Function PopStk()
+    Private Function PopStk() As Boolean
         PopStk = mSTK.Bit0
         mSTK.Bit0 = mSTK.Bit1
         mSTK.Bit1 = mSTK.Bit2
