@@ -9,8 +9,6 @@ Partial Public Class frmLadder
     '1=change Mode
     '2=insert Mode
 #End Region
-End Class
-Partial Public Class frmLadder
 
 #Region "[File]Menu"
     '-------------------------------------------------------------

@@ -1,4 +1,4 @@
-Partial Module stdCnvCirc
+Module stdCnvCirc
     Function CnvLadScrToILScr(AA(,) As uRealLadCell, BB() As uILLine) As Boolean
         ' Working copy for reduction. Valid indices are 0 to 6 in both dimensions; the first index
         ' is the column (CsrX) and the second is the row (CsrY).
