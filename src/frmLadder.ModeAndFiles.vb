@@ -453,7 +453,7 @@ Partial Public Class frmLadder
     ''' lines, #END, #SUM=, then the program comment up to EOF.
     ''' </summary>
     Private Sub SubFileOpen(ByVal FILE_NAME As String, ByVal MENU As Boolean)
-        Dim len As Integer, x As Integer, y As Integer
+        Dim i As Integer, x As Integer, y As Integer
         Dim buf As String
         Dim csum As Long = 0
 
@@ -527,12 +527,12 @@ Partial Public Class frmLadder
                 CalcSum(buf, csum)
                 If Mid(buf, 1, 6) = "#SIZE=" Then
                     gLastCmntList = Val(Mid(buf, 7))
-                    For len = 0 To gLastCmntList - 1
+                    For i = 0 To gLastCmntList - 1
                         buf = LineInput(1)
                         CalcSum(buf, csum)
                         ' The first 4 characters are the address and the rest is the comment text.
-                        gCmntList(len).Addr = Mid(buf, 1, 4)
-                        gCmntList(len).Cmnt = Mid(buf, 5)
+                        gCmntList(i).Addr = Mid(buf, 1, 4)
+                        gCmntList(i).Cmnt = Mid(buf, 5)
                     Next
 
                     buf = LineInput(1)
@@ -635,7 +635,7 @@ L1:
 
     ' ﾌｧｲﾙに保存(全般)
     Private Sub SubFileSaveAs()
-        Dim len As Integer, x As Integer, y As Integer
+        Dim x As Integer, y As Integer
         Dim csum As Long = 0
 
         ' Any error from here on jumps to L0.
